@@ -18,8 +18,12 @@ Partial Module modMain
         Dim searchIndx As Integer
         Dim filePath As String
         Dim fromCalc As Boolean
-        Dim isGrob As Boolean
+        Dim isModified As Boolean
+        Dim isGrob As Boolean       'true if it contains grob design, false it contains var, grob source or other text file 
         Dim isReadOnly As Boolean
+        Dim continousCheck As Integer
+        Dim isCorrect As Boolean
+        Dim lastAccessed As Integer
         Dim disposed As Boolean
         Dim keepOpenUntilClosedByCloseVar As Boolean
         Dim charCnt As Integer
@@ -355,6 +359,82 @@ end_function:
         End If
         CheckChangedCalFiles = found
     End Function
+
+    ''' <summary>
+    ''' Writes hp4xdev2.ini field for field in the order GetApplicationInfo reads it, with the use
+    ''' count one higher, the work space colours in hp4xdev2.pxc and the command list in hp4xcmdlst.
+    ''' </summary>
+    Public Sub SaveApplicationInfo()
+        Dim indx As Integer
+        Dim ix, iy As Integer
+        Dim x0, y0, x1, y1 As Integer
+
+        Try
+            FileOpen(2, gCurDir + "\hp4xdev2.ini", OpenMode.Output)
+            Write(2, gvarEditorPage)
+            For indx = 0 To gvarEditorPage - 1
+                Write(2, True)
+                Write(2, vareditorinfo(indx).filePath)
+                Write(2, viewMode)
+                Write(2, sendOnlyUpdatedVars)
+                Write(2, vareditorinfo(indx).isReadOnly)
+                Write(2, vareditorinfo(indx).keepOpenUntilClosedByCloseVar)
+            Next
+
+            Write(2, previewSize)
+            Write(2, projectPath)
+            Write(2, numTimesUsed + 1)
+
+            ' The whole work space is written, whatever region is selected, and the selection is
+            ' put back afterwards.
+            x0 = pickx0 : y0 = picky0 : x1 = pickx1 : y1 = picky1
+            pickx0 = 1 : picky0 = 1 : pickx1 = GRID_X_CELL : picky1 = GRID_Y_CELL
+            Write(2, GetGrobStr())
+            pickx0 = x0 : picky0 = y0 : pickx1 = x1 : picky1 = y1
+            FileOpen(1, gCurDir + "\hp4xdev2.pxc", OpenMode.Output)
+            For ix = 1 To GRID_X_CELL
+                For iy = 1 To GRID_Y_CELL
+                    Write(1, grob_colors(ix, iy).A) : Write(1, grob_colors(ix, iy).R) : Write(1, grob_colors(ix, iy).G) : Write(1, grob_colors(ix, iy).B)
+                Next
+            Next
+
+            Write(2, gNumRecentProjects)
+            For indx = 1 To gNumRecentProjects
+                Write(2, gRecentProjects(indx))
+            Next
+
+            Write(2, hp4xdev2frm.Left)
+            Write(2, hp4xdev2frm.Top)
+            Write(2, hp4xdev2frm.Width)
+            Write(2, hp4xdev2frm.Height)
+
+            Write(2, varEditorFont.Name)
+            Write(2, CInt(varEditorFont.Size))
+            Write(2, CInt(varEditorFont.Style))
+
+            Write(2, varEditorColor.A)
+            Write(2, varEditorColor.R)
+            Write(2, varEditorColor.G)
+            Write(2, varEditorColor.B)
+        Catch
+            MsgBox("Error saving hp4xdev2 settings!", MsgBoxStyle.Exclamation, "Exit hp4xdev2")
+        Finally
+            FileClose(1, 2)
+        End Try
+
+        Try
+            FileOpen(2, gCurDir + "\hp4xcmdlst", OpenMode.Output)
+            Write(2, numCmdFuncNames)
+            For indx = 0 To numCmdFuncNames - 1
+                Write(2, hp4xcmdlst(indx))
+            Next
+        Catch
+            MsgBox("Error saving command list!", MsgBoxStyle.Exclamation, "Exit hp4xdev2")
+        Finally
+            FileClose(2)
+        End Try
+
+    End Sub
 
     Public Sub GetApplicationInfo()
         Dim indx As Integer

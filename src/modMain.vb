@@ -83,15 +83,6 @@ Partial Module modMain
     ''' One entry per editor tab, looked up by tabVarEditor.SelectedIndex, so the array must stay
     ''' aligned with the tab pages.
     ''' </summary>
-    Structure hp4xdev2vareditorinfo
-        Dim filePath As String
-        Dim isModified As Boolean
-        Dim isGrob As Boolean       'true if it contains grob design, false it contains var, grob source or other text file 
-        Dim isReadOnly As Boolean
-        Dim continousCheck As Integer
-        Dim isCorrect As Boolean
-        Dim lastAccessed As Integer
-    End Structure
     Public vareditorinfo() As hp4xdev2vareditorinfo
 
     'DECLARE GLOBAL VARIABLE FOR PROJECT VIEW       
