@@ -190,10 +190,10 @@ Partial Module modMain
     Public Sub Main()
 
         gCurDir = System.Reflection.Assembly.GetExecutingAssembly().Location
-        ' LastIndexOf is 0-based and Mid is 1-based, hence the +2 and -2. For "C:\app\x.exe" the
+        ' LastIndexOfAny is 0-based and Mid is 1-based, hence the +2 and -2. For "C:\app\x.exe" the
         ' last "\" is at 6, indx is 8, and Mid keeps 6 characters, "C:\app", with no trailing
-        ' backslash.
-        Dim indx As Object = gCurDir.LastIndexOf("\") + 2
+        ' backslash. Under Mono the separator is "/", which is looked for as well.
+        Dim indx As Object = gCurDir.LastIndexOfAny("\/".ToCharArray()) + 2
         gCurDir = Mid(gCurDir, 1, indx - 2)
 
         set_hp_header()
