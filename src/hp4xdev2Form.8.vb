@@ -337,7 +337,7 @@ Partial Public Class hp4xdev2Form
         Try
             ' Collapses the doubled separator that FullPath produces when a node's text already
             ' ends in a backslash, such as a drive root.
-            directories = System.IO.Directory.GetDirectories(nodeSource.FullPath.Replace("\\", "\"))
+            directories = System.IO.Directory.GetDirectories(nodeSource.FullPath.Replace("\\", "\").Replace("/\", "/"))
 
         Catch ex As System.IO.IOException
             expandOk = False
@@ -354,7 +354,7 @@ Partial Public Class hp4xdev2Form
             For Each folder As String In directories
                 ' Gives the 1-based start of the last path segment. For "C:\a\bin", LastIndexOf is
                 ' 4, so lenstr is 6 and Mid returns the 3 characters "bin".
-                lenstr = folder.LastIndexOf("\") + 2
+                lenstr = folder.LastIndexOfAny("\/".ToCharArray()) + 2
 
                 str = VB.Mid(folder, lenstr, Len(folder) - lenstr + 1)
 
@@ -378,7 +378,7 @@ Partial Public Class hp4xdev2Form
                 ' earlier folder is never used.
                 If (expandOk AndAlso subDirectories.Length) Then
                     For Each folder2 As String In subDirectories
-                        lenstr = folder2.LastIndexOf("\") + 2
+                        lenstr = folder2.LastIndexOfAny("\/".ToCharArray()) + 2
 
                         str = VB.Mid(folder2, lenstr, Len(folder2) - lenstr + 1)
 
@@ -455,7 +455,7 @@ Partial Public Class hp4xdev2Form
                     For Each itm In selectedItems
                         ' Full path of each selected file in the tree's current folder. The
                         ' doubled separator is collapsed as in BeforeExpand.
-                        fileName = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\") & "\" & itm.Text
+                        fileName = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\").Replace("/\", "/") & "\" & itm.Text
                         ReDim Preserve fileList(y)
                         fileList(y) = fileName
                         y = y + 1
@@ -463,7 +463,7 @@ Partial Public Class hp4xdev2Form
 
                 Case 3
                     ' Only the first selected item is used as the project file in this view.
-                    downloadProjectPath = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\") & "\" & selectedItems.Item(0).Text
+                    downloadProjectPath = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\").Replace("/\", "/") & "\" & selectedItems.Item(0).Text
                     ' Stays False unless at least one variable qualifies, or an error or warning
                     ' stops the download.
                     okToDrag = False
@@ -492,7 +492,7 @@ Partial Public Class hp4xdev2Form
                             ' lenStr - 2 is the length up to, but not including, the last
                             ' backslash. For "C:\p\a.hp2", lenStr is 6 and projectName becomes
                             ' "C:\p", the project's folder rather than its file name.
-                            lenStr = downloadProjectPath.LastIndexOf("\") + 2 ' Get the project's folder from the file path
+                            lenStr = downloadProjectPath.LastIndexOfAny("\/".ToCharArray()) + 2 ' Get the project's folder from the file path
                             projectName = Mid(downloadProjectPath, 1, lenStr - 2)
 
                             ' Get date and time the project was last saved to calculator + file count
@@ -591,7 +591,7 @@ Partial Public Class hp4xdev2Form
                         For x = 0 To gvarEditorPage - 1
                             If vareditorinfo(x).fromCalc = True And vareditorinfo(x).updated = True Then
                                 fileName = vareditorinfo(x).filePath
-                                lenStr = fileName.LastIndexOf("\") + 2
+                                lenStr = fileName.LastIndexOfAny("\/".ToCharArray()) + 2
                                 str = VB.Mid(fileName, lenStr, Len(fileName) - lenStr + 1)
                                 ' Strips ".hp" or ".txt" from the file name. "PROG.hp" becomes
                                 ' "PROG" and "NOTE.txt" becomes "NOTE". Any other extension stays,
@@ -678,7 +678,7 @@ Partial Public Class hp4xdev2Form
             For i = 0 To FileListArray.Length - 1
                 ' Every dropped file is saved into the folder selected in the tree, and the list
                 ' is refreshed once at the end.
-                path = treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\") & "\"
+                path = treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\").Replace("/\", "/") & "\"
                 Save_Var_From_Calc(FileListArray(i), path)
             Next
             Display_File_Or_Project_View(treeViewHP4XDEV2.SelectedNode)

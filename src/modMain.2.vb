@@ -86,7 +86,7 @@ Partial Module modMain
                     ' LastIndexOf is 0-based and Mid is 1-based, so adding 2 starts just after the
                     ' last backslash; with no backslash it gives 1 and the whole string. For
                     ' "C:\v\ABC.hp" it gives 6 and "ABC.hp", and the tab shows "ABC".
-                    ir = p.LastIndexOf("\") + 2
+                    ir = p.LastIndexOfAny("\/".ToCharArray()) + 2
                     p = Mid(p, ir, Len(p) - ir + 1)
                     If Len(p) >= 3 Then
                         ' The extension check is case-sensitive, and only ".hp" and ".txt" are
@@ -156,7 +156,7 @@ Partial Module modMain
         If fullpath = "" Then
             ans = MessageBox.Show("Save current variable?", "Save Variable", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
         Else
-            ir = fullpath.LastIndexOf("\") + 2
+            ir = fullpath.LastIndexOfAny("\/".ToCharArray()) + 2
             fullpath = Mid(fullpath, ir, Len(fullpath) - ir + 1)
             ans = MessageBox.Show("Save '" & fullpath & "'?", "Save Variable", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
         End If
@@ -310,7 +310,7 @@ Partial Module modMain
         vareditorinfo(si).fromCalc = False
         hp4xdev2frm.tabVarEditor.TabPages(si).ImageIndex = 0
         hp4xdev2frm.tabVarEditor.TabPages(si).ToolTipText = fullpath
-        ir = fullpath.LastIndexOf("\") + 2
+        ir = fullpath.LastIndexOfAny("\/".ToCharArray()) + 2
         fullpath = Mid(fullpath, ir, Len(fullpath) - ir + 1)
         hp4xdev2frm.tabVarEditor.TabPages(si).Text = fullpath
 
@@ -335,7 +335,7 @@ Partial Module modMain
             ans = MessageBox.Show("Add file to project '" & tmpProjectName & "'? ", "Save Variable", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
             If ans = DialogResult.Yes Then
                 fullpath = vareditorinfo(si).filePath
-                ir = fullpath.LastIndexOf("\") + 2
+                ir = fullpath.LastIndexOfAny("\/".ToCharArray()) + 2
                 varFromProject = Mid(fullpath, ir, Len(fullpath) - ir + 1)
                 ' Splits the saved path into its folder, without the trailing backslash, and its
                 ' file name: "C:\p\A" gives "C:\p" and "A".

@@ -206,7 +206,7 @@ Partial Module modMain
 
 			' LastIndexOf counts from 0 and Mid from 1, so +2 points at the first character after
 			' the last backslash.
-			start = FileName.LastIndexOf("\") + 2
+			start = FileName.LastIndexOfAny("\/".ToCharArray()) + 2
 			' The counter only moves on when the suggested default name was kept.
 			If Mid(FileName, start, Len(FileName) - start + 1) = PathNameGrob Then
 				grob_design_file_num = grob_design_file_num + 1
@@ -258,7 +258,7 @@ Partial Module modMain
 				If answer = "" Then answer = "New"
 				answer = MessageBox.Show("Add file to project '" + answer & "'? ", "Save HP4X GROB", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
 				If answer = MsgBoxResult.Yes Then
-					endindex = FileName.LastIndexOf("\") + 2
+					endindex = FileName.LastIndexOfAny("\/".ToCharArray()) + 2
 					PathNameGrob = Mid(FileName, endindex, Len(FileName) - endindex + 1)
 					' Folder part without its trailing backslash.
 					PathLength = Mid(FileName, 1, endindex - 2)

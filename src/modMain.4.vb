@@ -315,7 +315,7 @@ Partial Module modMain
             ' "C:\p\Game.hp2" gives "C:\p\Game", the last "\" is at index 4, startPos is 6, and
             ' the result is "Game". With no backslash the whole string is kept.
             projectName = Mid(fprojName, 1, VB.Len(fprojName) - 4)
-            Dim startPos As Object = projectName.LastIndexOf("\") + 2
+            Dim startPos As Object = projectName.LastIndexOfAny("\/".ToCharArray()) + 2
             projectName = Mid(projectName, startPos, VB.Len(projectName) - startPos + 1)
             hp4xdev2frm.lblProjectName.Text = projectName
             hp4xdev2ToolTip.SetToolTip(hp4xdev2frm.lblProjectName, fprojName)
@@ -493,7 +493,7 @@ Partial Module modMain
             lbl.BackColor = Color.White
             ' Same name derivation as in OpenProjectFile.
             Name = Mid(gRecentProjects(i), 1, VB.Len(gRecentProjects(i)) - 4)
-            i2 = Name.LastIndexOf("\") + 2
+            i2 = Name.LastIndexOfAny("\/".ToCharArray()) + 2
             Name = Mid(Name, i2, VB.Len(Name) - i2 + 1)
             lbl.TextAlign = ContentAlignment.MiddleLeft
             lbl.Text = Name

@@ -244,7 +244,7 @@ Partial Module modMain
 				' "C:\work\demo", LastIndexOf is 7, so nm_begin is 9 and the name is "demo". A
 				' name with no backslash gives nm_begin 1 and keeps the whole name.
 				projectName = Mid(strSaveFileName, 1, Len(strSaveFileName) - 4)
-				nm_begin = projectName.LastIndexOf("\") + 2
+				nm_begin = projectName.LastIndexOfAny("\/".ToCharArray()) + 2
 				projectName = Mid(projectName, nm_begin, Len(projectName) - nm_begin + 1)
 
 				Call SaveProjectFile(strSaveFileName) 'overwrite with new project variables
@@ -382,7 +382,7 @@ Partial Module modMain
             FileOpen(1, fprojName, OpenMode.Output)
             ' Example: "C:\work\demo.hp2" gives nm_end 9 and prj_path "C:\work", without the
             ' trailing backslash.
-            nm_end = fprojName.LastIndexOf("\") + 2
+            nm_end = fprojName.LastIndexOfAny("\/".ToCharArray()) + 2
             prj_path = Mid(fprojName, 1, nm_end - 2)
             Write(1, prj_last_sent_date)
             Write(1, grob_design_file_num)

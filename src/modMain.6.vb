@@ -34,7 +34,7 @@ Partial Module modMain
             End If
 
             'set current path
-            i = fprojName.LastIndexOf("\") + 2  						' Extract current folder name.
+            i = fprojName.LastIndexOfAny("\/".ToCharArray()) + 2  						' Extract current folder name.
             ' Mid is 1-based, so taking i - 2 characters keeps everything before the last
             ' backslash. For "C:\proj\a.hpp" LastIndexOf gives 7, i is 9, and the folder is
             ' "C:\proj".
@@ -397,7 +397,7 @@ Partial Module modMain
                             For Each dirPath In dirs
 
                                 'extract dir name
-                                parseSlash = dirPath.LastIndexOf("\") + 2
+                                parseSlash = dirPath.LastIndexOfAny("\/".ToCharArray()) + 2
                                 ' For "C:\Windows" LastIndexOf gives 2, parseSlash is 4, and Mid
                                 ' takes 10 - 4 + 1 = 7 characters, giving "Windows".
                                 dirName = Mid(dirPath, parseSlash, Len(dirPath) - parseSlash + 1)

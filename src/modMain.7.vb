@@ -58,9 +58,9 @@ Partial Module modMain
                     ' after it, e.g. "C:\" and "dev" give "C:\\dev". The Replace collapses
                     ' that back to "C:\dev". If GetFiles fails, displayInfo becomes False and
                     ' the list stays empty.
-                    fileFolders = System.IO.Directory.GetFiles(selNode.FullPath.Replace("\\", "\"))
+                    fileFolders = System.IO.Directory.GetFiles(selNode.FullPath.Replace("\\", "\").Replace("/\", "/"))
                 Case 3    'project view
-                    fileFolders = System.IO.Directory.GetFiles(selNode.FullPath.Replace("\\", "\"), "*.hp2")
+                    fileFolders = System.IO.Directory.GetFiles(selNode.FullPath.Replace("\\", "\").Replace("/\", "/"), "*.hp2")
             End Select
         Catch
 
@@ -77,7 +77,7 @@ Partial Module modMain
                             ' LastIndexOf is 0-based and Mid is 1-based, hence the +2 to start
                             ' just after the last "\". For "C:\a\x.hp" the slash is at 4, indx
                             ' is 6 and Mid returns the 4 characters "x.hp".
-                            indx = aFile.LastIndexOf("\") + 2
+                            indx = aFile.LastIndexOfAny("\/".ToCharArray()) + 2
                             toDisplay = Mid(aFile, CType(indx, Integer), Len(aFile) - indx + 1)
                             newItem = New ListViewItem()
                             newItem.Text = toDisplay
@@ -106,7 +106,7 @@ Partial Module modMain
                             vareditorinfo(varIndx).updated Then
                             newItem = New ListViewItem()
                             aFile = vareditorinfo(varIndx).filePath
-                            slashIndx = aFile.LastIndexOf("\") + 2
+                            slashIndx = aFile.LastIndexOfAny("\/".ToCharArray()) + 2
                             outPut = Mid(aFile, CType(slashIndx, Integer), Len(aFile) - slashIndx + 1)
 
                             'HP4xdev2 save variables fetched from calculator
@@ -173,7 +173,7 @@ Partial Module modMain
         Dim slashIndx As Object
         Dim response As DialogResult
 
-        slashIndx = sourceFilePath.LastIndexOf("\") + 2
+        slashIndx = sourceFilePath.LastIndexOfAny("\/".ToCharArray()) + 2
 
         outPut = Mid(sourceFilePath, CType(slashIndx, Integer), Len(sourceFilePath) - slashIndx + 1)
 
@@ -657,7 +657,7 @@ end_function:
 
         ' Example: "C:\dev\proj\a.hp2" gives leftPath "C:\", keeping the slash to match the
         ' root node text, and rightPath "dev\proj\a.hp2".
-        idx = prjPath.IndexOf("\")
+        idx = prjPath.IndexOfAny("\/".ToCharArray())
         leftPath = Mid(prjPath, 1, idx + 1)
         rightPath = Mid(prjPath, Len(leftPath) + 1, Len(prjPath) - idx - 1)
 
@@ -682,7 +682,7 @@ end_function:
         ' deepest folder stays selected. If a folder is not found, the selection stays put and
         ' the next segment is looked up under it.
         Do
-            idx = rightPath.IndexOf("\")
+            idx = rightPath.IndexOfAny("\/".ToCharArray())
             If idx = -1 Then
                 okay = False
                 'done no more "\ to process and if not found something is wrong
@@ -700,7 +700,7 @@ end_function:
                     If StrComp(pathStr, leftPath) = 0 Then
                         'found something!
                         hp4xdev2frm.treeViewHP4XDEV2.SelectedNode = aNode.Nodes.Item(indx)
-                        leftPath = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\")
+                        leftPath = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\").Replace("/\", "/")
                         hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.Expand()
                         Exit For
                     End If

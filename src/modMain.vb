@@ -356,7 +356,7 @@ Partial Module modMain
                 For Each item In slectedItems
                     ' FullPath joins node texts with "\", which doubles the separator after a node
                     ' whose text already ends in one. The Replace collapses that.
-                    selected = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\") + "\" + item.Text
+                    selected = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\").Replace("/\", "/") + "\" + item.Text
                     Call OpenProject(selected)
                     ' Only the first selected project is opened. In the variable view below, every
                     ' selected file is opened.
@@ -368,7 +368,7 @@ Partial Module modMain
                 Dim slectedItems As ListView.SelectedListViewItemCollection
                 slectedItems = hp4xdev2frm.listViewHP4XDEV2.SelectedItems
                 For Each item In slectedItems
-                    selected = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\") + "\" + item.Text
+                    selected = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\").Replace("/\", "/") + "\" + item.Text
                     Call Open_Var(selected)
                 Next
         End Select
@@ -390,7 +390,7 @@ Partial Module modMain
 
                 selectedItems = hp4xdev2frm.listViewHP4XDEV2.SelectedItems
                 For Each item In selectedItems
-                    Dim tmppath As String = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\")
+                    Dim tmppath As String = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\").Replace("/\", "/")
                     Call Add_Var(tmppath, item.Text)
                 Next
         End Select
@@ -419,7 +419,7 @@ Partial Module modMain
                 Dim indx As Integer
                 ' The same 0-based to 1-based shift splits the chosen file. For "C:\d\prog" indx
                 ' is 6, fileName is Mid(s, 6, 4) = "prog" and varPath is "C:\d".
-                indx = selected.LastIndexOf("\") + 2
+                indx = selected.LastIndexOfAny("\/".ToCharArray()) + 2
                 fileName = Mid(selected, indx, Len(selected) - indx + 1)
                 varPath = Mid(selected, 1, indx - 2)
             End If

@@ -9,6 +9,7 @@ Public Module Ui
     Private ReadOnly answers As New Queue(Of Action(Of Form))
     Private WithEvents watcher As Timer
     Private lastForm As Form
+    Private unexpected As Integer
     ''' <summary>Caption and text of every window answered, in order.</summary>
     Public ReadOnly Said As New List(Of String)
 
@@ -16,15 +17,21 @@ Public Module Ui
         For Each a In acts
             answers.Enqueue(a)
         Next
+        Watch()
+    End Sub
+
+    Public Sub Watch()
         If watcher Is Nothing Then watcher = New Timer() With {.Interval = 40}
         watcher.Start()
     End Sub
 
     ''' <summary>Every queued answer must have been used.</summary>
     Public Sub Done()
-        Dim left As Integer = answers.Count
+        Dim left As Integer = answers.Count, extra As Integer = unexpected
         answers.Clear()
+        unexpected = 0
         If left <> 0 Then Assert.Fail(left & " window(s) expected but not shown; shown: " & String.Join(" | ", Said))
+        If extra <> 0 Then Assert.Fail(extra & " window(s) shown unasked; shown: " & String.Join(" | ", Said))
     End Sub
 
     Public Function Press(text As String) As Action(Of Form)
@@ -53,17 +60,26 @@ Public Module Ui
     End Function
 
     Private Sub watcher_Tick(sender As Object, e As EventArgs) Handles watcher.Tick
-        If answers.Count = 0 Then watcher.Stop() : Return
         Dim dialog As Form = Nothing
         For Each f As Form In Application.OpenForms
             If f.Visible AndAlso f.Modal AndAlso f IsNot lastForm Then dialog = f
         Next
         If dialog Is Nothing Then Return
-        If lastForm IsNot Nothing AndAlso lastForm.Visible Then Return
         lastForm = dialog
+        AddHandler dialog.VisibleChanged, AddressOf Hidden
         Dim field As FieldInfo = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
         Said.Add(dialog.Text & ": " & If(field Is Nothing, "", CStr(field.GetValue(dialog))))
-        answers.Dequeue()(dialog)
+        If answers.Count = 0 Then
+            unexpected += 1
+            dialog.Close()
+        Else
+            answers.Dequeue()(dialog)
+        End If
+    End Sub
+
+    Private Sub Hidden(sender As Object, e As EventArgs)
+        RemoveHandler CType(sender, Form).VisibleChanged, AddressOf Hidden
+        If sender Is lastForm Then lastForm = Nothing
     End Sub
 
     ''' <summary>Runs the window loop until the condition holds; fails after the given seconds.</summary>

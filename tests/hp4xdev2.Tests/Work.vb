@@ -1,0 +1,72 @@
+Imports System.IO
+
+''' <summary>Folders and a clean editor for each test, as a user would start a new piece of work.</summary>
+Public Module Work
+
+    Public ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "hp4xdev2-tests")
+
+    Public Function NewFolder(name As String) As String
+        Dim d As String = Path.Combine(Root, name)
+        If Directory.Exists(d) Then Directory.Delete(d, True)
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+
+    Public Function NewFile(folder As String, name As String, text As String) As String
+        Dim f As String = Path.Combine(folder, name)
+        File.WriteAllText(f, text)
+        Return f
+    End Function
+
+    ''' <summary>Closes every editor and starts a new project without asking, as after a restart.</summary>
+    Public Sub Restart()
+        Said.Clear()
+        Watch()
+        If Not hp4xdev2frm.Visible Then hp4xdev2frm.Show()
+        For i As Integer = 0 To gvarEditorPage - 1
+            vareditorinfo(i).updated = False
+            vareditorinfo(i).keepOpenUntilClosedByCloseVar = False
+        Next
+        Close_All_Vars()
+        projectUpdated = False
+        NewProject()
+        SetToolView(VIEW_VAR_EDITOR)
+    End Sub
+
+    Public Function Editor() As RichTextBox
+        Return CType(hp4xdev2frm.tabVarEditor.SelectedTab.Controls(0), RichTextBox)
+    End Function
+
+    ''' <summary>Selects the tree node of a folder, expanding the tree down to it as a user would.</summary>
+    Public Function ShowFolder(folder As String) As TreeNode
+        Dim node As TreeNode = hp4xdev2frm.treeViewHP4XDEV2.Nodes(0)
+        For Each part As String In folder.Split("/"c)
+            If part = "" Then Continue For
+            node.Collapse()
+            node.Expand()
+            node = node.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = part)
+        Next
+        hp4xdev2frm.treeViewHP4XDEV2.SelectedNode = node
+        Return node
+    End Function
+
+    Public Function Listed() As String()
+        Return hp4xdev2frm.listViewHP4XDEV2.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray()
+    End Function
+
+End Module
+
+''' <summary>Each test starts from a clean editor and a new project, and answers every window it opens.</summary>
+Public MustInherit Class ProgramTest
+
+    <SetUp>
+    Public Sub Begin()
+        Restart()
+    End Sub
+
+    <TearDown>
+    Public Sub Finish()
+        Done()
+    End Sub
+
+End Class
