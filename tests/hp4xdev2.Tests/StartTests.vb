@@ -35,4 +35,76 @@ Public Class StartTests
         exitCloseVar = False
     End Sub
 
+    <Test, Order(2)>
+    Public Sub The_run_count_read_from_the_settings_gives_a_notice_past_20_and_refuses_past_30()
+        Dim results As New List(Of Integer)
+        For Each runs In {20, 21, 30, 31}
+            numTimesUsed = runs - 1
+            SaveApplicationInfo()
+            GetApplicationInfo()
+            Assert.That(numTimesUsed, [Is].EqualTo(runs))
+            results.Add(isAllowedToRun())
+        Next
+        Assert.That(results, [Is].EqualTo({ALLOWED_TO_RUN, ALLOWED_TO_RUN_WITH_NOTICE, ALLOWED_TO_RUN_WITH_NOTICE, NOT_ALLOWED_TO_RUN_WITH_NOTICE}))
+    End Sub
+
+    <Test, Order(3)>
+    Public Sub Past_30_runs_the_intro_shows_the_register_form_and_never_the_main_window()
+        Said.Clear()
+        numTimesUsed = 31
+        Answer(Press("OK"), Press("OK"))
+        hp4xdev2frm.timerhp4xdev2.Enabled = True
+        PumpUntil(Function() Not hp4xdev2frm.timerhp4xdev2.Enabled AndAlso Not hp4xdev2Registerfrm.Visible)
+        Done()
+        Assert.That(Said(0), [Is].EqualTo("HP4XDEV2: Please register your copy of this software."))
+        Assert.That(Said(1), [Is].EqualTo("Register HP4XDEV2: "))
+    End Sub
+
+    <Test, Order(4)>
+    Public Sub The_settings_written_on_exit_are_read_back_at_the_next_start()
+        Restart()
+        Dim d As String = NewFolder("settings")
+        Add_Var(d, Path.GetFileName(NewFile(d, "v.hp", "<< 1 >>")))
+        Answer(Pick(Path.Combine(d, "kept.hp2")))
+        SaveProject(True)
+        hp4xdev2frm.Size = New Size(790, 700)
+        varEditorFont = New Font(FontFamily.GenericMonospace, 12, FontStyle.Bold Or FontStyle.Italic)
+        SetToolView(VIEW_GROB_EDITOR)
+        Mouse(hp4xdev2frm.pictBoxGrobWorkSpace, "OnMouseDown", 4 * 4 + 1, 6 * 3 + 1)
+        Mouse(hp4xdev2frm.pictBoxGrobWorkSpace, "OnMouseUp", 4 * 4 + 1, 6 * 3 + 1)
+        Answer(Sub(f)
+                   hp4xdev2CmdListfrm.textboxCommand.Text = "mycmd"
+                   hp4xdev2CmdListfrm.buttonAddCommand.PerformClick()
+                   hp4xdev2CmdListfrm.buttonCloseCommandTool.PerformClick()
+               End Sub, Press("OK"))
+        hp4xdev2frm.menuItemCommandList.PerformClick()
+        numTimesUsed = 4
+        Dim fontName As String = varEditorFont.Name
+        SaveApplicationInfo()
+
+        Restart()
+        Answer(Press("OK"), Press("OK"), Sub(f)
+                                             hp4xdev2CmdListfrm.buttonRevert.PerformClick()
+                                             hp4xdev2CmdListfrm.buttonCloseCommandTool.PerformClick()
+                                         End Sub, Press("OK"))
+        clearRecentProjectHistory()
+        New_Grob()
+        hp4xdev2frm.menuItemCommandList.PerformClick()
+        Done()
+        Assert.That(hp4xcmdlst, Has.No.Member("mycmd"))
+        hp4xdev2frm.Size = New Size(760, 640)
+        varEditorFont = New Font(FontFamily.GenericSansSerif, 9)
+        numTimesUsed = 0
+        GetApplicationInfo()
+
+        Assert.That(projectPath, [Is].EqualTo(Path.Combine(d, "kept.hp2")))
+        Assert.That(gRecentProjects(1), [Is].EqualTo(projectPath))
+        Assert.That({ghp4xdev2frmWidth, ghp4xdev2frmHeight}, [Is].EqualTo({790, 700}))
+        Assert.That({varEditorFont.Name, varEditorFont.Size.ToString(), varEditorFont.Style.ToString()}, [Is].EqualTo({fontName, "12", "Bold, Italic"}))
+        Assert.That(grob_cells(5, 7), [Is].EqualTo(1))
+        Assert.That(grob_colors(5, 7).ToArgb(), [Is].EqualTo(Color.Black.ToArgb()))
+        Assert.That(hp4xcmdlst, Has.Member("mycmd"))
+        Assert.That(numTimesUsed, [Is].EqualTo(5))
+    End Sub
+
 End Class

@@ -73,7 +73,18 @@ Public Module Ui
             unexpected += 1
             dialog.Close()
         Else
-            answers.Dequeue()(dialog)
+            ' Run from the window loop, not inside this tick, so that a window the answer opens is
+            ' answered in its turn.
+            Dim act As Action(Of Form) = answers.Dequeue()
+            dialog.BeginInvoke(New MethodInvoker(Sub()
+                                                     Try
+                                                         act(dialog)
+                                                     Catch ex As Exception
+                                                         Said.Add("answer failed: " & ex.Message)
+                                                         unexpected += 1
+                                                         dialog.Close()
+                                                     End Try
+                                                 End Sub))
         End If
     End Sub
 
