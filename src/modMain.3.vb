@@ -36,6 +36,8 @@ Partial Module modMain
 				End If
 				findindx = rtb.Find(searchtext, startindx, stopindx, gFindOptions)
 				If findindx <> -1 Then
+					' Mono's Find does not select the match as Windows does, so it is selected here.
+					rtb.Select(findindx, searchtext.Length)
 					If gFindNew Then
 						gFindFirstIndx = findindx
 						gFindNew = False

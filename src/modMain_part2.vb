@@ -774,7 +774,7 @@ Partial Module modMain
         End If
 
         If myRichTextBox.SelectionLength > 0 Then myRichTextBox.SelectionStart = myRichTextBox.SelectionStart + myRichTextBox.SelectionLength
-        myRichTextBox.Paste()
+        myRichTextBox.Paste(DataFormats.GetFormat(DataFormats.Text))
 
     End Sub
 

@@ -37,6 +37,16 @@ Public Module Work
         Return CType(hp4xdev2frm.tabVarEditor.SelectedTab.Controls(0), RichTextBox)
     End Function
 
+    ''' <summary>The selected editor's text with its line breaks as plain LF.</summary>
+    Public Function Shown() As String
+        Return Editor().Text.Replace(vbCr, "")
+    End Function
+
+    ''' <summary>Types at the caret of the selected editor, replacing the selection.</summary>
+    Public Sub Type(text As String)
+        Editor().SelectedText = text
+    End Sub
+
     ''' <summary>Selects the tree node of a folder, expanding the tree down to it as a user would.</summary>
     Public Function ShowFolder(folder As String) As TreeNode
         Dim node As TreeNode = hp4xdev2frm.treeViewHP4XDEV2.Nodes(0)
@@ -70,3 +80,33 @@ Public MustInherit Class ProgramTest
     End Sub
 
 End Class
+
+''' <summary>Mouse actions on the GROB work space, by cell (1-based, as the grid counts them).</summary>
+Public Module Grid
+
+    Public Sub Down(x As Integer, y As Integer)
+        Mouse(hp4xdev2frm.pictBoxGrobWorkSpace, "OnMouseDown", (x - 1) * 4 + 1, (y - 1) * 3 + 1)
+    End Sub
+
+    Public Sub Move(x As Integer, y As Integer)
+        Mouse(hp4xdev2frm.pictBoxGrobWorkSpace, "OnMouseMove", (x - 1) * 4 + 1, (y - 1) * 3 + 1)
+    End Sub
+
+    Public Sub Up(x As Integer, y As Integer)
+        Mouse(hp4xdev2frm.pictBoxGrobWorkSpace, "OnMouseUp", (x - 1) * 4 + 1, (y - 1) * 3 + 1)
+    End Sub
+
+    Public Sub PickPoint(x As Integer, y As Integer)
+        ClickOn(hp4xdev2frm.pictBoxSelectPoint)
+        Down(x, y)
+        Up(x, y)
+    End Sub
+
+    Public Sub PickRegion(x0 As Integer, y0 As Integer, x1 As Integer, y1 As Integer)
+        ClickOn(hp4xdev2frm.pictBoxPickUpGrob)
+        Down(x0, y0)
+        Move(x1, y1)
+        Up(x1, y1)
+    End Sub
+
+End Module
