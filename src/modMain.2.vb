@@ -426,7 +426,7 @@ Partial Module modMain
         If Not sflag Then
             si = hp4xdev2frm.tabVarEditor.SelectedIndex
             ' Closing the selected tab directly overrides keep-open.
-            vareditorinfo(si).keepOpenUntilClosedByCloseVar = False
+            If si <> -1 Then vareditorinfo(si).keepOpenUntilClosedByCloseVar = False
         Else
             si = indx
         End If

@@ -659,6 +659,8 @@ Partial Module modMain
         myRichTextBox.BorderStyle = BorderStyle.None
         myRichTextBox.Multiline = True
         myRichTextBox.WordWrap = False
+        ' Without this the Tab key moves the focus and never reaches richtextboxKeyDown.
+        myRichTextBox.AcceptsTab = True
         myRichTextBox.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.Both
         myRichTextBox.Font = varEditorFont
         myRichTextBox.BackColor = Color.White

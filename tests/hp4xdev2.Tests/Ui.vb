@@ -35,14 +35,14 @@ Public Module Ui
     End Sub
 
     Public Function Press(text As String) As Action(Of Form)
-        Return Sub(f) Find(Of Button)(f, Function(b) Plain(b.Text) = Plain(text)).PerformClick()
+        Return Sub(f) FindControl(Of Button)(f, Function(b) Plain(b.Text) = Plain(text)).PerformClick()
     End Function
 
     ''' <summary>Types a full path into a file dialog's name box and presses its Open or Save button.</summary>
     Public Function Pick(path As String) As Action(Of Form)
         Return Sub(f)
-                   Find(Of ComboBox)(f, Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                   Find(Of Button)(f, Function(b) Plain(b.Text) = "open" OrElse Plain(b.Text) = "save").PerformClick()
+                   FindControl(Of ComboBox)(f, Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                   FindControl(Of Button)(f, Function(b) Plain(b.Text) = "open" OrElse Plain(b.Text) = "save").PerformClick()
                End Sub
     End Function
 
@@ -50,10 +50,10 @@ Public Module Ui
         Return s.Replace("&", "").Trim().ToLowerInvariant()
     End Function
 
-    Public Function Find(Of T As Control)(parent As Control, test As Func(Of T, Boolean)) As T
+    Public Function FindControl(Of T As Control)(parent As Control, test As Func(Of T, Boolean)) As T
         For Each c As Control In parent.Controls
             If TypeOf c Is T AndAlso test(CType(c, T)) Then Return CType(c, T)
-            Dim inner As T = Find(Of T)(c, test)
+            Dim inner As T = FindControl(Of T)(c, test)
             If inner IsNot Nothing Then Return inner
         Next
         Return Nothing
