@@ -110,3 +110,37 @@ Public Module Grid
     End Sub
 
 End Module
+
+''' <summary>The GROB editor with an empty work space, black pen drawing pixels on, 1 pixel wide, REPL.</summary>
+Public MustInherit Class GrobTest
+    Inherits ProgramTest
+
+    <SetUp>
+    Public Sub EmptyWorkSpace()
+        SetToolView(VIEW_GROB_EDITOR)
+        ClickOn(hp4xdev2frm.pictBoxPickUpGrob)
+        Grid.Up(1, 1)
+        Answer(Press("OK"))
+        ClickOn(hp4xdev2frm.pictBoxClearGrobWS)
+        Done()
+        Said.Clear()
+        While DrawOn <> DRAW_MODE_PIXEL_ON : ClickOn(hp4xdev2frm.pictBoxGrobPen) : End While
+        While DrawPen <> LINE_WIDTH_1_PIXEL : ClickOn(hp4xdev2frm.pictBoxGrobPenWidth) : End While
+        While grob_merge_mode <> MERGE_MODE_REPL : ClickOn(hp4xdev2frm.pictBoxMergeMode) : End While
+        While pixelColor <> PIXEL_COLOR_BLACK : ClickOn(hp4xdev2frm.pictBoxPixelColor) : End While
+        While CharSize <> CHAR_SIZE_SMALL : ClickOn(hp4xdev2frm.pictBoxCharSize) : End While
+    End Sub
+
+    Public Shared Function Cells(x0 As Integer, y0 As Integer, x1 As Integer, y1 As Integer) As String
+        Dim rows As New List(Of String)
+        For y As Integer = y0 To y1
+            Dim row As String = ""
+            For x As Integer = x0 To x1
+                row &= If(grob_cells(x, y) <> 0, "#", ".")
+            Next
+            rows.Add(row)
+        Next
+        Return String.Join("/", rows)
+    End Function
+
+End Class
