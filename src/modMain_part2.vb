@@ -417,6 +417,9 @@ Partial Module modMain
     End Sub
 
     Public Sub grobPictBoxDoubleClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' A picture of the project grobs portfolio carries its file in Tag. That file is opened in
+        ' its own tab first, so that Edit_Grob loads it.
+        If Not sender.Tag Is Nothing Then Open_Var(sender.Tag)
         Edit_Grob()
     End Sub
 
@@ -514,6 +517,8 @@ Partial Module modMain
                 tp.Controls.Add(lbl2)
 
                 myVar = var_path_grob(i) & "\" & var_name_grob(i)
+                pb.Tag = myVar
+                AddHandler pb.DoubleClick, AddressOf grobPictBoxDoubleClicked
                 lbl2.Text = " " & var_name_grob(i)
                 ' The shared cell grid is cleared before each read so that pixels from the
                 ' previous grob do not carry into this one.
@@ -563,6 +568,8 @@ Partial Module modMain
                 tp.Controls.Add(lbl2)
 
                 myVar = var_path_grob_support(i) & "\" & var_name_grob_support(i)
+                pb.Tag = myVar
+                AddHandler pb.DoubleClick, AddressOf grobPictBoxDoubleClicked
                 lbl2.Text = " " & var_name_grob_support(i)
                 For k = 1 To 64
                     For k1 = 1 To 131
