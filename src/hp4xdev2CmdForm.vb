@@ -27,7 +27,7 @@ Partial Public Class hp4xdev2CmdForm
 		msgBoxresult = MessageBox.Show("Add '" & ncmd & "' to the command and function list?", "Add Command/Function Name", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
 		If msgBoxresult = DialogResult.OK Then
 			' A name already in the list is rejected and the list is left unchanged.
-			For j = 1 To numCmdFuncNames - 1
+			For j = 0 To numCmdFuncNames - 1
 				If ncmd = hp4xcmdlst(j) Then
 					MessageBox.Show("'" & ncmd & "' is already in the list!", "Add Command/Function Name", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
 					hp4xdev2CmdListfrm.buttonAddCommand.Enabled = False

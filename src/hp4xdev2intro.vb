@@ -19,8 +19,8 @@ Partial Public Class hp4xdev2intro
     End Sub
 
     Private Sub buttonClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles buttonClose.Click
+        ' Only hidden: a form shown modeless is disposed by Close, and About shows it again later.
         hp4xdev2Introfrm.Visible = False
-        hp4xdev2Introfrm.Close()
     End Sub
 
     Private Sub hp4xdev2intro_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

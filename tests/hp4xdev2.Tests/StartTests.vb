@@ -52,12 +52,12 @@ Public Class StartTests
     Public Sub Past_30_runs_the_intro_shows_the_register_form_and_never_the_main_window()
         Said.Clear()
         numTimesUsed = 31
-        Answer(Press("OK"), Press("OK"))
+        Answer(Sub(f) Assert.That(f, [Is].SameAs(hp4xdev2Introfrm)), Press("OK"), Press("OK"))
         hp4xdev2frm.timerhp4xdev2.Enabled = True
-        PumpUntil(Function() Not hp4xdev2frm.timerhp4xdev2.Enabled AndAlso Not hp4xdev2Registerfrm.Visible)
+        hp4xdev2Introfrm.ShowDialog()
         Done()
-        Assert.That(Said(0), [Is].EqualTo("HP4XDEV2: Please register your copy of this software."))
-        Assert.That(Said(1), [Is].EqualTo("Register HP4XDEV2: "))
+        Assert.That(Said(1), [Is].EqualTo("HP4XDEV2: Please register your copy of this software."))
+        Assert.That(Said(2), [Is].EqualTo("Register HP4XDEV2: "))
     End Sub
 
     <Test, Order(4)>
@@ -67,7 +67,8 @@ Public Class StartTests
         Add_Var(d, Path.GetFileName(NewFile(d, "v.hp", "<< 1 >>")))
         Answer(Pick(Path.Combine(d, "kept.hp2")))
         SaveProject(True)
-        hp4xdev2frm.Size = New Size(790, 700)
+        hp4xdev2frm.Bounds = New Rectangle(310, 70, 790, 700)
+        varEditorColor = Color.Blue
         varEditorFont = New Font(FontFamily.GenericMonospace, 12, FontStyle.Bold Or FontStyle.Italic)
         SetToolView(VIEW_GROB_EDITOR)
         Mouse(hp4xdev2frm.pictBoxGrobWorkSpace, "OnMouseDown", 4 * 4 + 1, 6 * 3 + 1)
@@ -92,14 +93,16 @@ Public Class StartTests
         hp4xdev2frm.menuItemCommandList.PerformClick()
         Done()
         Assert.That(hp4xcmdlst, Has.No.Member("mycmd"))
-        hp4xdev2frm.Size = New Size(760, 640)
+        hp4xdev2frm.Bounds = New Rectangle(300, 60, 760, 640)
+        varEditorColor = Color.Black
         varEditorFont = New Font(FontFamily.GenericSansSerif, 9)
         numTimesUsed = 0
         GetApplicationInfo()
 
         Assert.That(projectPath, [Is].EqualTo(Path.Combine(d, "kept.hp2")))
         Assert.That(gRecentProjects(1), [Is].EqualTo(projectPath))
-        Assert.That({ghp4xdev2frmWidth, ghp4xdev2frmHeight}, [Is].EqualTo({790, 700}))
+        Assert.That({ghp4xdev2frmPosX, ghp4xdev2frmPosY, ghp4xdev2frmWidth, ghp4xdev2frmHeight}, [Is].EqualTo({310, 70, 790, 700}))
+        Assert.That(varEditorColor.ToArgb(), [Is].EqualTo(Color.Blue.ToArgb()))
         Assert.That({varEditorFont.Name, varEditorFont.Size.ToString(), varEditorFont.Style.ToString()}, [Is].EqualTo({fontName, "12", "Bold, Italic"}))
         Assert.That(grob_cells(5, 7), [Is].EqualTo(1))
         Assert.That(grob_colors(5, 7).ToArgb(), [Is].EqualTo(Color.Black.ToArgb()))
