@@ -484,8 +484,9 @@ Partial Public Class hp4xdev2Form
                         End If
 
                         ' Dragging the project that is open with unsaved changes sends nothing, so
-                        ' stale files are not downloaded.
-                        If downloadProjectPath = projectPath And projectUpdated = True Then
+                        ' stale files are not downloaded. The tree joins its path with "\" while a
+                        ' dialog under Mono gives "/", so both are compared with "\".
+                        If downloadProjectPath.Replace("/", "\") = projectPath.Replace("/", "\") And projectUpdated = True Then
                             msgResult = MessageBox.Show("Please save project first!", "Download Project To HP", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         Else
 
