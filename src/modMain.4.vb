@@ -134,13 +134,13 @@ Partial Module modMain
                     ' colour below, but colours already read stay set.
                     FileOpen(1, fname & ".pxc", OpenMode.Input)
                     For i = dxs To dxs + dwid - 1
-                        For y = dys To dys + dhgt - 1
+                        For y = dys To dys + htrim - 1 'rows cut off at the bottom are read and skipped
                             Input(1, rgb_transparency)
                             Input(1, rgb_red)
                             Input(1, rgb_green)
                             Input(1, rgb_blue)
                             pcolor = Color.FromArgb(rgb_transparency, rgb_red, rgb_green, rgb_blue)
-                            grob_colors(i, y) = pcolor
+                            If y <= 64 Then grob_colors(i, y) = pcolor
                         Next y
                     Next i
                     loadedGraphic = True

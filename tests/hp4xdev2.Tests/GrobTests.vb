@@ -158,6 +158,25 @@ Public Class GrobTests
     End Sub
 
     <Test>
+    Public Sub A_GROB_opened_partly_off_the_grid_keeps_each_pixels_colour()
+        Dim d As String = NewFolder("cutgrob")
+        Down(1, 1) : Up(1, 1) : Down(2, 1) : Up(2, 1)
+        ClickOn(hp4xdev2frm.pictBoxPixelColor)
+        Down(1, 3) : Up(1, 3) : Down(2, 2) : Up(2, 2)
+        PickRegion(1, 1, 3, 4)
+        Answer(Pick(Path.Combine(d, "cut")), Press("No"))
+        ClickOn(hp4xdev2frm.pictBoxSaveGrob)
+        Answer(Press("OK"))
+        ClickOn(hp4xdev2frm.pictBoxClearGrobWS)
+        PickPoint(130, 62)
+        Answer(Pick(Path.Combine(d, "cut")), Press("Yes"))
+        ClickOn(hp4xdev2frm.pictBoxOpenGrob)
+        Assert.That(Cells(130, 62, 131, 64), [Is].EqualTo("##/.#/#."))
+        Assert.That({grob_colors(130, 62).ToArgb(), grob_colors(131, 62).ToArgb(), grob_colors(131, 63).ToArgb(), grob_colors(130, 64).ToArgb()},
+                    [Is].EqualTo({Color.Black.ToArgb(), Color.Black.ToArgb(), Color.Red.ToArgb(), Color.Red.ToArgb()}))
+    End Sub
+
+    <Test>
     Public Sub The_variable_editor_displays_inserts_and_edits_GROBs()
         SetToolView(VIEW_VAR_EDITOR)
         New_Var(True)
