@@ -30,10 +30,12 @@ Public Class CalcConnForm
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.Copy
     End Sub
 
-    ''' <summary>The program joins its paths with "\", so a name is taken after either separator.</summary>
+    ''' <summary>The program joins its paths with "\", so a name is taken after either separator.
+    ''' A file sent back from this folder replaces itself, so it keeps its contents.</summary>
     Private Sub Dropped(sender As Object, e As DragEventArgs)
         For Each f As String In CType(e.Data.GetData(DataFormats.FileDrop), String())
-            File.Copy(f, Path.Combine(memory, f.Substring(f.LastIndexOfAny("\/".ToCharArray()) + 1)), True)
+            Dim target As String = Path.Combine(memory, f.Substring(f.LastIndexOfAny("\/".ToCharArray()) + 1))
+            If Path.GetFullPath(f.Replace("\", "/")) <> Path.GetFullPath(target) Then File.Copy(f, target, True)
         Next
         Fill()
     End Sub
