@@ -62,7 +62,7 @@ Partial Module modMain
                 For ir = 0 To gvarEditorPage - 1
                     ' Paths compare without regard to case. A file that is already open only
                     ' brings its tab to the front rather than opening a second copy.
-                    If UCase(vareditorinfo(ir).filePath) = UCase(fnfull) Then
+                    If UCase(vareditorinfo(ir).filePath).Replace("/", "\") = UCase(fnfull).Replace("/", "\") Then
                         ffound = False
                         SetToolView(1)
                         hp4xdev2frm.tabVarEditor.SelectedIndex = ir
@@ -318,7 +318,7 @@ Partial Module modMain
             For ir = 1 To num_var_var
                 ' Project lists are 1-based. A saved file that belongs to the project gets a new
                 ' edit date, and the project view is refreshed.
-                If UCase(vareditorinfo(si).filePath) = UCase(var_path_var(ir) & "\" & var_name_var(ir)) Then
+                If UCase(vareditorinfo(si).filePath).Replace("/", "\") = UCase(var_path_var(ir) & "\" & var_name_var(ir)).Replace("/", "\") Then
                     projectUpdated = True
                     var_edited_date_var(ir) = Date.Now
                     SaveProjectDisplayStatus()
@@ -514,7 +514,7 @@ Partial Module modMain
         If num_var_var <> 0 Then
             For ii = 1 To num_var_var
                 For jj = 0 To gvarEditorPage - 1
-                    If UCase(vareditorinfo(jj).filePath) = UCase(var_path_var(ii) & "\" & var_name_var(ii)) Then
+                    If UCase(vareditorinfo(jj).filePath).Replace("/", "\") = UCase(var_path_var(ii) & "\" & var_name_var(ii)).Replace("/", "\") Then
                         ' An edited variable stays open unless the whole project is closing. Even
                         ' then, Close_Var may still ask before closing it.
                         If Not (vareditorinfo(jj).updated = False Or cflag) Then
@@ -538,7 +538,7 @@ Partial Module modMain
         If num_var_grob <> 0 Then
             For ii = 1 To num_var_grob
                 For jj = 0 To gvarEditorPage - 1
-                    If UCase(vareditorinfo(jj).filePath) = UCase(var_path_grob(ii) & "\" & var_name_grob(ii)) Then
+                    If UCase(vareditorinfo(jj).filePath).Replace("/", "\") = UCase(var_path_grob(ii) & "\" & var_name_grob(ii)).Replace("/", "\") Then
                         If Not (vareditorinfo(jj).updated = False Or cflag) Then
                             Exit For
                         End If
@@ -558,7 +558,7 @@ Partial Module modMain
         If num_var_grob_ref <> 0 Then
             For ii = 1 To num_var_grob_ref
                 For jj = 0 To gvarEditorPage - 1
-                    If UCase(vareditorinfo(jj).filePath) = UCase(var_path_grob_support(ii) & "\" & var_name_grob_support(ii)) Then
+                    If UCase(vareditorinfo(jj).filePath).Replace("/", "\") = UCase(var_path_grob_support(ii) & "\" & var_name_grob_support(ii)).Replace("/", "\") Then
                         If Not (vareditorinfo(jj).updated = False Or cflag) Then
                             Exit For
                         End If

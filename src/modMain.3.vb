@@ -221,10 +221,10 @@ Partial Module modMain
 			'Check if name is same as an existing var
 			If num_var_grob <> 0 Then
 				For index = 1 To num_var_grob
-					searchname = UCase(FileName)
+					searchname = UCase(FileName).Replace("/", "\")
 					' Paths are compared without regard to case. Only the first matching entry
 					' gets the new edit date.
-					If searchname = UCase(var_path_grob(index) & "\" & var_name_grob(index)) Then
+					If searchname = UCase(var_path_grob(index) & "\" & var_name_grob(index)).Replace("/", "\") Then
 						projectUpdated = True
 						var_edited_date_grob(index) = Date.Now
 						SaveProjectDisplayStatus()
@@ -240,8 +240,8 @@ Partial Module modMain
 			If Not success Then
 				If num_var_grob_ref <> 0 Then
 					For index = 1 To num_var_grob_ref
-						searchname = UCase(FileName)
-						If searchname = UCase(var_path_grob_support(index) & "\" & var_name_grob_support(index)) Then
+						searchname = UCase(FileName).Replace("/", "\")
+						If searchname = UCase(var_path_grob_support(index) & "\" & var_name_grob_support(index)).Replace("/", "\") Then
 							projectUpdated = True
 							var_edited_date_grob_support(index) = Date.Now
 							SaveProjectDisplayStatus()

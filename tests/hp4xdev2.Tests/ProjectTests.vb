@@ -76,6 +76,30 @@ Public Class ProjectTests
     End Sub
 
     <Test>
+    Public Sub A_variable_saved_through_the_dialog_is_dated_on_save_found_open_from_the_tree_and_closed_at_exit()
+        Dim d As String = NewFolder("dialogpaths")
+        New_Var(True)
+        Type("<< 5 6 * swap >>")
+        Answer(Press("Yes"), Pick(Path.Combine(d, "MULT")), Press("Yes"))
+        Save_Var(True)
+        Dim before As Date = var_edited_date_var(1)
+        projectUpdated = False
+        Threading.Thread.Sleep(20)
+        Type(" DROP")
+        Answer(Press("Yes"))
+        Save_Var(False)
+        Assert.That(var_edited_date_var(1), [Is].GreaterThan(before))
+        Assert.That(projectUpdated, [Is].True)
+        hp4xdev2frm.treeViewProject.SelectedNode = hp4xdev2frm.treeViewProject.Nodes(0).Nodes(0)
+        Raise(hp4xdev2frm.treeViewProject, "OnDoubleClick", EventArgs.Empty)
+        Assert.That(gvarEditorPage, [Is].EqualTo(1))
+        Answer(Pick(Path.Combine(d, "demo.hp2")))
+        Assert.That(LastSaveHp4xdev2(), [Is].True)
+        exitCloseVar = False
+        Assert.That(gvarEditorPage, [Is].EqualTo(0))
+    End Sub
+
+    <Test>
     Public Sub The_portfolio_draws_every_project_grob_and_a_double_click_opens_one_in_the_grob_editor()
         Dim d As String = Build("portfolio")
         ClickOn(hp4xdev2frm.pictBoxPrjGrobsPort)
