@@ -257,15 +257,15 @@ Partial Public Class hp4xdev2Form
                     lblDeltaxy.Text = "dx = " & Str(pickx1 - pickx0 + 1) & " dy = " & Str(picky1 - picky0 + 1)
                 End If
             ElseIf DrawGrob = 3 Then
-                X = Get_cell_x(X)
-                Y = Get_cell_y(Y)
-                If X <> 0 And Y <> 0 Then
+                mvxx = Get_cell_x(X)
+                mvyy = Get_cell_y(Y)
+                If mvxx <> 0 And mvyy <> 0 Then
                     ' dmvx/dmvy hold the offset from the selection's top-left cell to the cell
                     ' that was grabbed, so mvxx/mvyy is the new top-left. Example: selection
                     ' 10..14, grabbed at 12 gives dmvx = 2; with the mouse at 20 the shadow
                     ' spans 18..22.
-                    mvxx = X - dmvx
-                    mvyy = Y - dmvy
+                    mvxx = mvxx - dmvx
+                    mvyy = mvyy - dmvy
                     t = mvxx + (pickx1 - pickx0)
                     d = mvyy + (picky1 - picky0)
                     ' The moved shadow must stay inside columns 1..131 and rows 1..64; a
@@ -375,7 +375,7 @@ Partial Public Class hp4xdev2Form
             mpx = smvx0 : mpy = smvy0
             Call Paste_Grob()
             mpx = dx : mpy = dy
-            grobSpace.DrawRectangle(hp4xdev2PenGrid, (pickx0 - 1) * 4, (picky0 - 1) * 3, (pickx1 - pickx0) * 4, (picky1 - picky0) * 3)
+            grobSpace.DrawRectangle(hp4xdev2PenGrid, (pickx0 - 1) * 4, (picky0 - 1) * 3, (pickx1 - pickx0 + 1) * 4, (picky1 - picky0 + 1) * 3)
             pickx0 = smvx0 : pickx1 = smvx1 : picky0 = smvy0 : picky1 = smvy1
         End If
         ' The move tool stays active after mouse up so the region can be dragged again. Every

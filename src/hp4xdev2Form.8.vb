@@ -646,9 +646,13 @@ Partial Public Class hp4xdev2Form
                     End If
 
                     If viewMode = 4 Then
-                        ' Var is no longer marked as updated
-                        vareditorinfo(x).updated = False
-                        hp4xdev2frm.tabVarEditor.TabPages.Item(x).ImageIndex = 3
+                        ' Each var sent is no longer marked as updated
+                        For x = 0 To gvarEditorPage - 1
+                            If Array.IndexOf(fileList, vareditorinfo(x).filePath) >= 0 Then
+                                vareditorinfo(x).updated = False
+                                hp4xdev2frm.tabVarEditor.TabPages.Item(x).ImageIndex = 3
+                            End If
+                        Next
                         Display_File_Or_Project_View(Nothing)
                     End If
                 End If

@@ -469,13 +469,13 @@ Partial Public Class hp4xdev2Form
         'menuItemViewDownloadFile
         '
         Me.menuItemViewDownloadFile.Index = 0
-        Me.menuItemViewDownloadFile.Shortcut = System.Windows.Forms.Shortcut.CtrlF
+        Me.menuItemViewDownloadFile.Shortcut = System.Windows.Forms.Shortcut.CtrlShiftF
         Me.menuItemViewDownloadFile.Text = "&File"
         '
         'menuItemViewDownloadProject
         '
         Me.menuItemViewDownloadProject.Index = 1
-        Me.menuItemViewDownloadProject.Shortcut = System.Windows.Forms.Shortcut.CtrlP
+        Me.menuItemViewDownloadProject.Shortcut = System.Windows.Forms.Shortcut.CtrlShiftP
         Me.menuItemViewDownloadProject.Text = "&Project"
         '
         'menuItemViewDownloadFromCalculator

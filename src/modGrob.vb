@@ -971,6 +971,8 @@ Module modGrob
                 'if 2 rows to go, then do it (would draw 3 rows if not)
                 If (k = 13 And ((mpy + 2 * CharHeight) <= GRID_Y_CELL)) Then
                     grobSpace.DrawRectangle(hp4xdev2PenGrid, (mpx - 1) * 4, (mpy - 1) * 3, 4, 3)
+                    ' Enter before any character is typed returns to the load point itself.
+                    If mpxCW0 = 0 Then mpxCW0 = mpx
                     mpx = mpxCW0
                     mpy = mpy + CharHeight + 1
                     grobSpace.DrawRectangle(hp4xdev2penSelectPoint, (mpx - 1) * 4, (mpy - 1) * 3, 4, 3)

@@ -55,7 +55,7 @@ Partial Module modMain
 					If (gFindOptions And RichTextBoxFinds.Reverse) Then
 						' The next reverse search stops before this match, and the next forward
 						' search starts after it, so the same match is not found twice.
-						vareditorinfo(tabindx).searchIndx = findindx - 1
+						vareditorinfo(tabindx).searchIndx = findindx
 					Else
 						vareditorinfo(tabindx).searchIndx = findindx + searchtext.Length
 					End If

@@ -247,7 +247,7 @@ Partial Module modMain
 				nm_begin = projectName.LastIndexOfAny("\/".ToCharArray()) + 2
 				projectName = Mid(projectName, nm_begin, Len(projectName) - nm_begin + 1)
 
-				Call SaveProjectFile(strSaveFileName) 'overwrite with new project variables
+				If Not SaveProjectFile(strSaveFileName) Then Exit Function 'overwrite with new project variables
 				projectUpdated = False
 				Call SaveProjectDisplayStatus()
 				hp4xdev2frm.lblProjectName.Text = projectName
@@ -321,15 +321,13 @@ Partial Module modMain
             End If
         Catch
             MsgBox("Error opening HP4X project!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Update project data")
+            ' A file that could not be read is left as it is.
+            Exit Function
         Finally
             FileClose(1)
         End Try
 
-        prj_last_sent_date = System.DateTime.Now ' save time in last sent field - set to current time rather than time from file
-        ' prj_last_sent_date gets the same time as the file, so the in-memory date matches what is
-        ' written.
-        last_sent_date = System.DateTime.Now
-        hp4xdev2frm.lblPrjLastSent.Text = "Project Last Downloaded: " & last_sent_date.ToString
+        last_sent_date = System.DateTime.Now ' save time in last sent field - set to current time rather than time from file
         Try
             FileOpen(1, fprojName, OpenMode.Output)
 
@@ -360,6 +358,10 @@ Partial Module modMain
                     Write(1, var_edited_date_grob_support_last(i))
                 Next
             End If
+            ' prj_last_sent_date and the label get the same time as the file once it is written.
+            prj_last_sent_date = last_sent_date
+            hp4xdev2frm.lblPrjLastSent.Text = "Project Last Downloaded: " & last_sent_date.ToString
+            UpdateLastDownloadProjectFile = True
 
         Catch
             MsgBox("Error saving HP4X project!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Update project data")
@@ -424,6 +426,7 @@ Partial Module modMain
                     Write(1, var_edited_date_grob_support(i))
                 Next
             End If
+            SaveProjectFile = True
         Catch
             MsgBox("Error saving HP4X project!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Save Project")
         Finally

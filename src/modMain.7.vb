@@ -478,7 +478,7 @@ end_function:
                     If StrComp(aVarFile, "") <> 0 Then  'only open file if it exists at startup
                         Open_Var(aVarFile)              'open the file in the var editor
                         If readOnlyFlag Then            'if "was read only then"
-                            hp4xdev2frm.tabVarEditor.SelectedIndex = indx   'select the file tab in editor
+                            hp4xdev2frm.tabVarEditor.SelectedIndex = gvarEditorPage - 1   'select the file tab in editor
                             Set_File_Read_Only()        'then set the file access to read only
                         End If
                         vareditorinfo(gvarEditorPage - 1).keepOpenUntilClosedByCloseVar = keepOpenUntilClosedFlag

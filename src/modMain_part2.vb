@@ -48,6 +48,10 @@ Partial Module modMain
             Exit Sub
         End If
 
+        If vareditorinfo(si).isGrob Then
+            Exit Sub
+        End If
+
         tp = hp4xdev2frm.tabVarEditor.TabPages.Item(si)
         richTextBox1 = CType(tp.Controls.Item(0), RichTextBox)
         ' Under Option Strict Off, the current date and time are converted to text in the current

@@ -130,6 +130,11 @@ Public Class GrobTests
         PickPoint(129, 40)
         Raise(hp4xdev2frm, "OnKeyPress", New KeyPressEventArgs("w"c))
         Assert.That({Cells(129, 40, 131, 48), mpx.ToString()}, [Is].EqualTo({".../.../.../.../.../.../.../.../...", "129"}))
+        PickPoint(20, 20)
+        Raise(hp4xdev2frm, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+        Assert.That({mpx, mpy}, [Is].EqualTo({20, 30}))
+        Raise(hp4xdev2frm, "OnKeyPress", New KeyPressEventArgs("1"c))
+        Assert.That(mpx, [Is].GreaterThan(20))
     End Sub
 
     <Test>

@@ -150,7 +150,7 @@ Public Class ProjectTests
     End Sub
 
     <Test>
-    Public Sub A_missing_or_cut_short_project_file_is_refused()
+    Public Sub A_missing_or_cut_short_project_file_is_refused_and_left_as_it_is_and_a_failed_save_keeps_the_changes()
         Dim d As String = Build("broken")
         Answer(Pick(Path.Combine(d, "whole.hp2")))
         SaveProject(False)
@@ -161,6 +161,14 @@ Public Class ProjectTests
         OpenProject(cut)
         Assert.That(Said.Skip(Said.Count - 2), [Is].EqualTo({"Open Project: Error opening HP4X project!", "Open Project: Error opening HP4X project!"}))
         Assert.That(projectName, [Is].EqualTo("whole"))
+        Answer(Press("OK"))
+        UpdateLastDownloadProjectFile(cut)
+        Assert.That(File.ReadAllText(cut), [Is].EqualTo(text.Substring(0, text.Length \ 2)))
+        Add_Var(d, Path.GetFileName(NewFile(d, "w.hp", "<< 2 >>")))
+        Directory.Delete(d, True)
+        Answer(Press("OK"))
+        Assert.That(SaveProject(False), [Is].False)
+        Assert.That({Said.Last(), CStr(projectUpdated)}, [Is].EqualTo({"Save Project: Error saving HP4X project!", "True"}))
     End Sub
 
 End Class

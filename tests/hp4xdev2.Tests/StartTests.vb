@@ -6,17 +6,20 @@ Public Class StartTests
     Public Shared ReadOnly Dir As String = Path.GetDirectoryName(GetType(modMain).Assembly.Location)
 
     <Test, Order(1)>
-    Public Sub Main_shows_the_intro_then_the_main_window_and_exit_writes_the_settings()
+    Public Sub Main_shows_the_intro_then_the_main_window_with_the_last_editors_and_exit_writes_the_settings()
         For Each f In {"hp4xdev2.ini", "hp4xdev2.pxc", "hp4xcmdlst"}
             File.Delete(Path.Combine(Dir, f))
         Next
-        Dim introText As String = "", roots As Integer, firstRoot As String = "", view As String = "", glyph As Integer
+        Dim kept As String = NewFile(NewFolder("start"), "v.hp", "<< 1 >>")
+        Dim lastRun As String = File.ReadAllText(NewFile(Dir, "hp4xdev2.ini", "2,#TRUE#,"""",0,#FALSE#,#FALSE#,#FALSE#,#TRUE#,""" & kept & """,0,#FALSE#,#TRUE#,#FALSE#,1,"""",0" & vbCrLf))
+        Dim introText As String = "", roots As Integer, firstRoot As String = "", view As String = "", glyph As Integer, reopened As String = ""
         Answer(Sub(f) introText = hp4xdev2Introfrm.lblSharewareVersion.Text,
                Sub(f)
                    roots = hp4xdev2frm.treeViewHP4XDEV2.Nodes.Count
                    firstRoot = hp4xdev2frm.treeViewHP4XDEV2.Nodes(0).Text
                    view = hp4xdev2frm.lblViewType.Text
                    glyph = cw1(CHAR_SIZE_SMALL, 34)
+                   reopened = hp4xdev2frm.tabVarEditor.SelectedTab.Text & " " & vareditorinfo(0).isReadOnly
                    f.Close()
                End Sub)
         modMain.Main()
@@ -28,8 +31,9 @@ Public Class StartTests
         Assert.That(toolMode, [Is].EqualTo(VIEW_VAR_EDITOR))
         Assert.That(enableChar, [Is].True)
         Assert.That(glyph, [Is].EqualTo(3))
+        Assert.That(reopened, [Is].EqualTo("v True"))
         Assert.That(gCurDir, [Is].EqualTo(Dir))
-        Assert.That(File.Exists(Path.Combine(Dir, "hp4xdev2.ini")), [Is].True)
+        Assert.That(File.ReadAllText(Path.Combine(Dir, "hp4xdev2.ini")), [Is].Not.EqualTo(lastRun))
         Assert.That(File.Exists(Path.Combine(Dir, "hp4xcmdlst")), [Is].True)
         ' The process would end here; the later tests go on with the same forms.
         exitCloseVar = False

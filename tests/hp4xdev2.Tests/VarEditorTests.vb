@@ -129,6 +129,22 @@ Public Class VarEditorTests
         hp4xdev2frm.menuItemFind.PerformClick()
         Assert.That(found, [Is].EqualTo({6, 20, 6, 20, 0, 11}))
         Assert.That(Said(1), [Is].EqualTo("Find: Find reached the starting point of the search of variable!"))
+        New_Var(True)
+        Type("betabeta")
+        gFindNew = True
+        found.Clear()
+        Answer(Sub(f)
+                   findFrm.txtBoxFindText.Text = "beta"
+                   findFrm.chkBoxSearchUp.Checked = True
+                   For i As Integer = 1 To 2
+                       findFrm.buttonFind.PerformClick()
+                       found.Add(Editor().SelectionStart - Head.Length - 2)
+                   Next
+                   findFrm.chkBoxSearchUp.Checked = False
+                   findFrm.buttonFindClose.PerformClick()
+               End Sub)
+        hp4xdev2frm.menuItemFind.PerformClick()
+        Assert.That(found, [Is].EqualTo({4, 0}))
     End Sub
 
     <Test>
@@ -247,7 +263,7 @@ Public Class VarEditorTests
         Assert.That(Save_Var(False), [Is].False)
         Dim d As String = NewFolder("grobtab")
         Open_Var(NewFile(d, "PIC", "GROB 8 1 FF"))
-        Cut_Var() : Paste_Var() : insertSpecialChar(0) : Insert_Select_Point() : find() : InsertFile()
+        Cut_Var() : Paste_Var() : insertSpecialChar(0) : Insert_Select_Point() : find() : InsertFile() : Insert_Date_Time()
         Assert.That(Save_Var(False), [Is].False)
         Assert.That(hp4xdev2frm.tabVarEditor.SelectedTab.Controls(0), [Is].InstanceOf(Of PictureBox))
         Assert.That(Said, [Is].Empty)
