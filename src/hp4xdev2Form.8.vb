@@ -61,6 +61,7 @@ Partial Public Class hp4xdev2Form
     Private Sub tabVarEditor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabVarEditor.Click
         ' Clicking a tab focuses the page's first control, the editor box, so typing continues
         ' there.
+        If hp4xdev2frm.tabVarEditor.SelectedIndex = -1 Then Exit Sub
         CType(hp4xdev2frm.tabVarEditor.TabPages.Item(hp4xdev2frm.tabVarEditor.SelectedIndex), Control).Controls(0).Focus()
     End Sub
     Private Sub pictBoxVarEditorCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictBoxVarEditorCut.Click

@@ -449,6 +449,9 @@ Partial Module modMain
         ' Tab indices have shifted, so any find in progress restarts from the first editor.
         gFindSi = -1
         gFindNew = True
+        ' The last changed editor shifts with the later tabs, and Undo has none once it is closed.
+        If gLastChangedEditorSi = si Then gLastChangedEditorSi = -1
+        If gLastChangedEditorSi > si Then gLastChangedEditorSi = gLastChangedEditorSi - 1
         ' With no editors left this becomes an empty array with upper bound -1.
         ReDim Preserve vareditorinfo(gvarEditorPage - 1)
 
@@ -489,6 +492,7 @@ Partial Module modMain
         gvarEditorPage = dv
         gFindSi = -1
         gFindNew = True
+        gLastChangedEditorSi = -1
         ReDim Preserve vareditorinfo(gvarEditorPage - 1)
     End Sub
     Public Sub CloseAllPrjVars(ByVal cflag As Boolean)

@@ -94,6 +94,12 @@ Public Class VarEditorTests
         Assert.That(Shown(), [Is].EqualTo(Head & vbLf & " betaalpha"))
         ClickOn(hp4xdev2frm.pictBoxVarEditorRedo)
         Assert.That(Shown(), [Is].EqualTo(Head & vbLf & " betaalphabeta"))
+        Tabs().SelectedIndex = 1
+        Type("x")
+        Answer(Press("Yes"))
+        hp4xdev2frm.menuItemCloseVariable.PerformClick()
+        hp4xdev2frm.menuItemVarEditorUndo.PerformClick()
+        Assert.That(Shown(), [Is].EqualTo(Head & vbLf & " betaalphabeta"))
     End Sub
 
     <Test>
@@ -259,6 +265,7 @@ Public Class VarEditorTests
     <Test>
     Public Sub Editor_commands_with_no_tab_open_or_on_a_grob_tab_do_nothing()
         hp4xdev2frm.menuItemCloseVariable.PerformClick()
+        Raise(hp4xdev2frm.tabVarEditor, "OnClick", EventArgs.Empty)
         Cut_Var() : Copy_Var() : Paste_Var() : Insert_Date_Time() : InsertGrob() : find()
         Assert.That(Save_Var(False), [Is].False)
         Dim d As String = NewFolder("grobtab")
