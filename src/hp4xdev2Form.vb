@@ -1,6 +1,7 @@
 Partial Public Class hp4xdev2Form
 	Inherits System.Windows.Forms.Form
 
+#Region "hp4xdev2Form controls"
 #Region " Designer Definitions "
 
 	''' <summary>
@@ -263,6 +264,7 @@ Partial Public Class hp4xdev2Form
 	''' </summary>
 	Private components As System.ComponentModel.IContainer
 
+#End Region
 #End Region
 
 End Class
