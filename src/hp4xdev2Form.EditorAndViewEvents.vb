@@ -17,39 +17,39 @@ Partial Public Class hp4xdev2Form
         Change_Color()
     End Sub
     Private Sub menuItemCutGrob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemCutGrob.Click
-        SetToolView(2)
+        SetToolView(VIEW_GROB_EDITOR)
         Cut_Grob()
     End Sub
     Private Sub menuItemCopyGrob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemCopyGrob.Click
-        SetToolView(2)
+        SetToolView(VIEW_GROB_EDITOR)
         Copy_Grob()
     End Sub
     Private Sub menuItemPasteGrob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemPasteGrob.Click
-        SetToolView(2)
+        SetToolView(VIEW_GROB_EDITOR)
         Paste_Grob()
     End Sub
     Private Sub menuItemClearWorkSpace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemClearWorkSpace.Click
-        SetToolView(2)
+        SetToolView(VIEW_GROB_EDITOR)
         New_Grob()
     End Sub
     Private Sub menuItemSelectPoint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemSelectPoint.Click
-        SetToolView(2)
+        SetToolView(VIEW_GROB_EDITOR)
         Select_Point()
     End Sub
     Private Sub menuItemSelectRegion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemSelectRegion.Click
-        SetToolView(2)
+        SetToolView(VIEW_GROB_EDITOR)
         Pick_Up_Grob()
     End Sub
     Private Sub menuItemMoveGrob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemMoveGrob.Click
-        SetToolView(2)
+        SetToolView(VIEW_GROB_EDITOR)
         Move_Grob()
     End Sub
     Private Sub menuItemCenterGrob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemCenterGrob.Click
-        SetToolView(2)
+        SetToolView(VIEW_GROB_EDITOR)
         Center_Grob()
     End Sub
     Private Sub menuItemDrawLineBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemDrawLineBox.Click
-        SetToolView(2)
+        SetToolView(VIEW_GROB_EDITOR)
         Draw_Line_Box()
     End Sub
     Private Sub menuItemNewVar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemNewVar.Click
@@ -405,13 +405,13 @@ Partial Public Class hp4xdev2Form
         Display_File_Or_Project_View((nodeSelected))
     End Sub
     Private Sub pictBoxProjectView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictBoxProjectView.Click
-        SetUpView(1)
+        SetUpView(PROJECT_VIEW)
     End Sub
     Private Sub pictBoxDownloadProjView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictBoxDownloadProjView.Click
-        SetUpView(3)
+        SetUpView(DOWNLOAD_PROJECT_VIEW)
     End Sub
     Private Sub pictBoxDownloadFileView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictBoxDownloadFileView.Click
-        SetUpView(2)
+        SetUpView(DOWNLOAD_FILE_VIEW)
     End Sub
     Private Sub listViewHP4XDEV2_ItemDrag(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles listViewHP4XDEV2.ItemDrag
         ' Only list items start a drag. Any other dragged object is ignored and dropDataSource is
@@ -452,7 +452,7 @@ Partial Public Class hp4xdev2Form
             ' Build a list of all files being dragged
 
             Select Case viewMode
-                Case 2
+                Case DOWNLOAD_FILE_VIEW
                     For Each itm In selectedItems
                         ' Full path of each selected file in the tree's current folder. The
                         ' doubled separator is collapsed as in BeforeExpand.
@@ -462,7 +462,7 @@ Partial Public Class hp4xdev2Form
                         y = y + 1
                     Next itm
 
-                Case 3
+                Case DOWNLOAD_PROJECT_VIEW
                     ' Only the first selected item is used as the project file in this view.
                     downloadProjectPath = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\").Replace("/\", "/") & "\" & selectedItems.Item(0).Text
                     ' Stays False unless at least one variable qualifies, or an error or warning
@@ -585,7 +585,7 @@ Partial Public Class hp4xdev2Form
                 ' =================================================
                 ' TEXT FILE OPTION
                 ' =================================================
-                Case 4
+                Case DOWNLOAD_FILE_FROM_CALC_VIEW
                     ' For each selected item, looks for an editor tab whose file came from the
                     ' calculator and is marked updated. The tab's file name, without its
                     ' extension, must equal the item text.
@@ -638,7 +638,7 @@ Partial Public Class hp4xdev2Form
                 ' Bookkeeping runs only for a drop that set gDragDropValidDrop. A cancelled drag
                 ' leaves the download record and the updated marks unchanged.
                 If gDragDropValidDrop = True Then
-                    If viewMode = 3 Then
+                    If viewMode = DOWNLOAD_PROJECT_VIEW Then
                         ' Records the download through UpdateLastDownloadProjectFile, then
                         ' refreshes the list and the project nodes.
                         UpdateLastDownloadProjectFile(downloadProjectPath)
@@ -646,7 +646,7 @@ Partial Public Class hp4xdev2Form
                         SetUpProjectViewNodes()
                     End If
 
-                    If viewMode = 4 Then
+                    If viewMode = DOWNLOAD_FILE_FROM_CALC_VIEW Then
                         ' Each var sent is no longer marked as updated
                         For x = 0 To gvarEditorPage - 1
                             If Array.IndexOf(fileList, vareditorinfo(x).filePath) >= 0 Then
@@ -670,7 +670,7 @@ Partial Public Class hp4xdev2Form
     Private Sub listViewHP4XDEV2_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles listViewHP4XDEV2.DragEnter
         ' Files are accepted only in view 2, and only when the drag did not start in this same
         ' list. That prevents dropping the list onto itself.
-        If e.Data.GetDataPresent(DataFormats.FileDrop) = True And dropDataSource = 0 And viewMode = 2 Then
+        If e.Data.GetDataPresent(DataFormats.FileDrop) = True And dropDataSource = 0 And viewMode = DOWNLOAD_FILE_VIEW Then
             e.Effect = DragDropEffects.All
         Else
             e.Effect = DragDropEffects.None
@@ -695,11 +695,11 @@ Partial Public Class hp4xdev2Form
 
             ' A drag from this list is accepted by the editor only in view 2. Project and
             ' text-file drags from the list are refused here.
-            If dropDataSource = 1 And viewMode <> 2 Then
+            If dropDataSource = 1 And viewMode <> DOWNLOAD_FILE_VIEW Then
                 e.Effect = DragDropEffects.None
             Else
                 e.Effect = DragDropEffects.All
-                If viewMode = 4 Then
+                If viewMode = DOWNLOAD_FILE_FROM_CALC_VIEW Then
                     dropDataSource = 0
                 End If
             End If
@@ -723,7 +723,7 @@ Partial Public Class hp4xdev2Form
         End If
     End Sub
     Private Sub pictBoxFromToCalcView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictBoxFromToCalcView.Click
-        SetUpView(4)
+        SetUpView(DOWNLOAD_FILE_FROM_CALC_VIEW)
     End Sub
     Private Sub pictBoxVarEditorEditGrob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictBoxVarEditorEditGrob.Click
         Edit_Grob()

@@ -25,13 +25,11 @@ Partial Public Class hp4xdev2Form
 	End Sub
 
 	Private Sub pictBoxViewVarEditor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictBoxViewVarEditor.Click
-		' Tool view numbers are shared with the menu handlers: 1 is the variable editor and 2 the
-		' grob editor.
-		SetToolView(1)
+		SetToolView(VIEW_VAR_EDITOR)
 	End Sub
 
 	Private Sub pictBoxViewGrobEditor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictBoxViewGrobEditor.Click
-		SetToolView(2)
+		SetToolView(VIEW_GROB_EDITOR)
 	End Sub
 
 	Private Sub pictBoxChangeSize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictBoxChangeSize.Click
@@ -39,21 +37,21 @@ Partial Public Class hp4xdev2Form
 	End Sub
 
 	Private Sub menuItemViewVarEditor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItemViewVarEditor.Click
-		SetToolView(1)
+		SetToolView(VIEW_VAR_EDITOR)
 	End Sub
 
 	Private Sub menuItemViewGrobEditor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItemViewGrobEditor.Click
-		SetToolView(2)
+		SetToolView(VIEW_GROB_EDITOR)
 	End Sub
 
 	Private Sub menuItemViewDownloadProject_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItemViewDownloadProject.Click
 		' View numbers are shared with the other menu handlers: 1 project, 2 download file, 3
 		' download project, 4 download from calculator.
-		SetUpView(3)
+		SetUpView(DOWNLOAD_PROJECT_VIEW)
 	End Sub
 
 	Private Sub menuItemViewDownloadFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItemViewDownloadFile.Click
-		SetUpView(2)
+		SetUpView(DOWNLOAD_FILE_VIEW)
 	End Sub
 
 	Private Sub menuItemReadOnly_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItemReadOnly.Click
@@ -98,7 +96,7 @@ Partial Public Class hp4xdev2Form
 
 	Private Sub pictBoxAddVar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictBoxAddVar.Click
 		' The variable editor is shown first so the new variable opens in it.
-		SetToolView(1)
+		SetToolView(VIEW_VAR_EDITOR)
 		Add_Var("", "")
 	End Sub
 
@@ -107,7 +105,7 @@ Partial Public Class hp4xdev2Form
 	End Sub
 
 	Private Sub pictBoxRemoveVar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictBoxRemoveVar.Click
-		SetToolView(1)
+		SetToolView(VIEW_VAR_EDITOR)
 		RemoveSelectedVarFromProject()
 	End Sub
 
@@ -120,7 +118,7 @@ Partial Public Class hp4xdev2Form
 	End Sub
 
 	Private Sub menuItemAddItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuItemAddItem.Click
-		SetToolView(1)
+		SetToolView(VIEW_VAR_EDITOR)
 		Add_Var("", "")
 	End Sub
 
@@ -129,7 +127,7 @@ Partial Public Class hp4xdev2Form
 	End Sub
 
 	Private Sub pictBoxCloseAllPrjVars_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictBoxCloseAllPrjVars.Click
-		SetToolView(1)
+		SetToolView(VIEW_VAR_EDITOR)
 		CloseAllPrjVars(False)
 	End Sub
 
@@ -161,11 +159,11 @@ Partial Public Class hp4xdev2Form
 	End Sub
 
 	Private Sub menuItemViewProject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemViewProject.Click
-		SetUpView(1)
+		SetUpView(PROJECT_VIEW)
 	End Sub
 
 	Private Sub menuItemViewDownloadFromCalculator_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemViewDownloadFromCalculator.Click
-		SetUpView(4)
+		SetUpView(DOWNLOAD_FILE_FROM_CALC_VIEW)
 	End Sub
 
 	Private Sub pictBoxSetSendVarOption_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictBoxSetSendVarOption.Click
@@ -173,12 +171,12 @@ Partial Public Class hp4xdev2Form
 	End Sub
 
 	Private Sub menuItemOpenGrob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemOpenGrob.Click
-		SetToolView(2)
+		SetToolView(VIEW_GROB_EDITOR)
 		OpenGrob()
 	End Sub
 
 	Private Sub menuItemSaveGrob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemSaveGrob.Click
-		SetToolView(2)
+		SetToolView(VIEW_GROB_EDITOR)
 		SaveGrob()
 	End Sub
 

@@ -89,39 +89,39 @@ Partial Public Class hp4xdev2Form
             hp4xdev2ToolTip.SetToolTip(pictBoxVarFont, "Change Font and Font Size")
         End If
         Select Case DrawOn
-            Case 1
+            Case DRAW_MODE_PIXEL_ON
                 hp4xdev2ToolTip.SetToolTip(pictBoxGrobPen, "Grob Pen Mode Pixel: On")
-            Case 2
+            Case DRAW_MODE_PIXEL_OFF
                 hp4xdev2ToolTip.SetToolTip(pictBoxGrobPen, "Grob Pen Mode Pixel: Off")
         End Select
         Select Case grob_merge_mode
-            Case 1
+            Case MERGE_MODE_REPL
                 hp4xdev2ToolTip.SetToolTip(pictBoxMergeMode, "Grob Merge Mode: REPL")
-            Case 2
+            Case MERGE_MODE_GOR
                 hp4xdev2ToolTip.SetToolTip(pictBoxMergeMode, "Grob Merge Mode: GOR")
-            Case 3
+            Case MERGE_MODE_GXOR
                 hp4xdev2ToolTip.SetToolTip(pictBoxMergeMode, "Grob Merge Mode: GXOR")
         End Select
         Select Case centermode
-            Case 1
+            Case CENTER_MODE_HOR_VER
                 hp4xdev2ToolTip.SetToolTip(pictBoxGrobCenterMode, "Grob Center Mode: Horizontal and Vertical")
-            Case 2
+            Case CENTER_MODE_HOR
                 hp4xdev2ToolTip.SetToolTip(pictBoxGrobCenterMode, "Grob Center Mode: Horizontal")
-            Case 3
+            Case CENTER_MODE_VER
                 hp4xdev2ToolTip.SetToolTip(pictBoxGrobCenterMode, "Grob Center Mode: Vertical")
         End Select
         Select Case DrawPen
-            Case 1
+            Case LINE_WIDTH_1_PIXEL
                 hp4xdev2ToolTip.SetToolTip(pictBoxGrobPenWidth, "Grob Pen Width: 1 pixel")
-            Case 2
+            Case LINE_WIDTH_3_PIXELS
                 hp4xdev2ToolTip.SetToolTip(pictBoxGrobPenWidth, "Grob Pen Width: 3 pixels")
         End Select
         Select Case CharSize
-            Case 1
+            Case CHAR_SIZE_SMALL
                 hp4xdev2ToolTip.SetToolTip(pictBoxCharSize, "Character Size: Small")
-            Case 2
+            Case CHAR_SIZE_MEDIUM
                 hp4xdev2ToolTip.SetToolTip(pictBoxCharSize, "Character Size: Medium")
-            Case 3
+            Case CHAR_SIZE_LARGE
                 hp4xdev2ToolTip.SetToolTip(pictBoxCharSize, "Character Size: Large")
         End Select
     End Sub
@@ -136,7 +136,7 @@ Partial Public Class hp4xdev2Form
         Dim I As Integer = hp4xdev2frm.tabVarEditor.SelectedIndex
         Dim T As RichTextBox
         Try
-            If toolMode = 2 Then
+            If toolMode = VIEW_GROB_EDITOR Then
                 ' In tool mode 2 every key goes to the grob editor and is consumed, so the
                 ' variable editor never sees it.
                 Call process_key_press_for_grob_editor(Asc(e.KeyChar))
@@ -159,7 +159,7 @@ Partial Public Class hp4xdev2Form
         Dim I As Integer = hp4xdev2frm.tabVarEditor.SelectedIndex
         Dim T As RichTextBox
         Try
-            If toolMode = 1 Then
+            If toolMode = VIEW_VAR_EDITOR Then
                 If I <> -1 Then
                     T = CType(hp4xdev2frm.tabVarEditor.TabPages.Item(I).Controls(0), RichTextBox)
                     vareditorinfo(I).searchIndx = T.SelectionStart
@@ -186,36 +186,35 @@ Partial Public Class hp4xdev2Form
         ' a fixed offset, so the icon order in imgLstGrobToolBox must match: center mode 0..2,
         ' char size 3..5, pen 6..7, pen width 8..9, merge mode 10..12.
         DrawPen += 1
-        If DrawPen > 2 Then DrawPen = 1
+        If DrawPen > LINE_WIDTH_3_PIXELS Then DrawPen = LINE_WIDTH_1_PIXEL
         hp4xdev2frm.pictBoxGrobPenWidth.Image = hp4xdev2frm.imgLstGrobToolBox.Images.Item(7 + DrawPen)
         Call hp4xdev2SetToolTip(False)
     End Sub
 
     Private Sub pictBoxMergeMode_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictBoxMergeMode.Click
         grob_merge_mode += 1
-        If grob_merge_mode > 3 Then grob_merge_mode = 1
+        If grob_merge_mode > MERGE_MODE_GXOR Then grob_merge_mode = MERGE_MODE_REPL
         hp4xdev2frm.pictBoxMergeMode.Image = hp4xdev2frm.imgLstGrobToolBox.Images.Item(9 + grob_merge_mode)
         Call hp4xdev2SetToolTip(False)
     End Sub
 
     Private Sub pictBoxGrobCenterMode_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictBoxGrobCenterMode.Click
         centermode += 1
-        If centermode > 3 Then centermode = 1
+        If centermode > CENTER_MODE_VER Then centermode = CENTER_MODE_HOR_VER
         hp4xdev2frm.pictBoxGrobCenterMode.Image = hp4xdev2frm.imgLstGrobToolBox.Images.Item(centermode - 1)
         Call hp4xdev2SetToolTip(False)
     End Sub
 
     Private Sub pictBoxCharSize_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictBoxCharSize.Click
         CharSize += 1
-        If CharSize > 3 Then CharSize = 1
+        If CharSize > CHAR_SIZE_LARGE Then CharSize = CHAR_SIZE_SMALL
         Select Case CharSize
-            Case 1
-                ' Character heights are 5, 7 and 9 for the small, medium and large sizes.
-                CharHeight = 5
-            Case 2
-                CharHeight = 7
-            Case 3
-                CharHeight = 9
+            Case CHAR_SIZE_SMALL
+                CharHeight = CHAR_HEIGHT_SMALL
+            Case CHAR_SIZE_MEDIUM
+                CharHeight = CHAR_HEIGHT_MEDIUM
+            Case CHAR_SIZE_LARGE
+                CharHeight = CHAR_HEIGHT_LARGE
         End Select
         hp4xdev2frm.pictBoxCharSize.Image = hp4xdev2frm.imgLstGrobToolBox.Images.Item(2 + CharSize)
         Call hp4xdev2SetToolTip(False)
@@ -223,7 +222,7 @@ Partial Public Class hp4xdev2Form
 
     Private Sub pictBoxGrobPen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictBoxGrobPen.Click
         DrawOn += 1
-        If DrawOn > 2 Then DrawOn = 1
+        If DrawOn > DRAW_MODE_PIXEL_OFF Then DrawOn = DRAW_MODE_PIXEL_ON
         hp4xdev2frm.pictBoxGrobPen.Image = hp4xdev2frm.imgLstGrobToolBox.Images.Item(5 + DrawOn)
         Call hp4xdev2SetToolTip(False)
     End Sub

@@ -842,22 +842,22 @@ Module modGrob
 
         ' Cycles through 1 to 6; toolbox images 13 to 18 match the six colors.
         pixelColor = pixelColor + 1
-        If pixelColor > 6 Then pixelColor = 1
+        If pixelColor > PIXEL_COLOR_PURPLE Then pixelColor = PIXEL_COLOR_BLACK
 
         hp4xdev2frm.pictBoxPixelColor.Image = hp4xdev2frm.imgLstGrobToolBox.Images(12 + pixelColor)
 
         Select Case pixelColor
-            Case 1
+            Case PIXEL_COLOR_BLACK
                 hp4xdev2PenPixelOn.Color = Color.Black
-            Case 2
+            Case PIXEL_COLOR_RED
                 hp4xdev2PenPixelOn.Color = Color.Red
-            Case 3
+            Case PIXEL_COLOR_GREEN
                 hp4xdev2PenPixelOn.Color = Color.Green
-            Case 4
+            Case PIXEL_COLOR_BLUE
                 hp4xdev2PenPixelOn.Color = Color.Blue
-            Case 5
+            Case PIXEL_COLOR_YELLOW
                 hp4xdev2PenPixelOn.Color = Color.Yellow
-            Case 6
+            Case PIXEL_COLOR_PURPLE
                 hp4xdev2PenPixelOn.Color = Color.Purple
         End Select
 
@@ -1039,17 +1039,17 @@ Module modGrob
                         For syf = 1 To CharHeight
 
                             'populating grob_cells from file based on size
-                            If CharSize = 1 Then
+                            If CharSize = CHAR_SIZE_SMALL Then
                                 ' Off pixels of the glyph are copied too, so typing replaces the
                                 ' cells under the glyph instead of merging with them.
                                 grob_cells(sxf + mpx - 1, syf + mpy - 1) = char1_cells(sxs + sxf - 1, sys + syf - 1)
                             End If
 
-                            If CharSize = 2 Then  'two
+                            If CharSize = CHAR_SIZE_MEDIUM Then
                                 grob_cells(sxf + mpx - 1, syf + mpy - 1) = char2_cells(sxs + sxf - 1, sys + syf - 1)
                             End If
 
-                            If CharSize = 3 Then  'three
+                            If CharSize = CHAR_SIZE_LARGE Then
                                 grob_cells(sxf + mpx - 1, syf + mpy - 1) = char3_cells(sxs + sxf - 1, sys + syf - 1)
                             End If
 

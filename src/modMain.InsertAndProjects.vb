@@ -253,7 +253,7 @@ Partial Module modMain
         hp4xdev2frm.lblProjectName.Text = "New"
         hp4xdev2frm.lblPrjLastSent.Text = "Project Last Downloaded: "
         SetUpProjectViewNodes()
-        SetUpView(1)
+        SetUpView(PROJECT_VIEW)
     End Sub
 
     'Open a project HP4XDev2 .hp2 or hp4xdev .hpx
@@ -326,7 +326,7 @@ Partial Module modMain
                 sprj_last_sent_date = prj_last_sent_date.ToString
             End If
             hp4xdev2frm.lblPrjLastSent.Text = "Project Last Downloaded: " & sprj_last_sent_date
-            SetUpView(1)
+            SetUpView(PROJECT_VIEW)
             'set last envir variable's editor focus the first thing happen
             OpenAllProjectVariables()
             If Not oldProj Then AddToRecentProjectList(fprojName)

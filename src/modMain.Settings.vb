@@ -53,13 +53,13 @@ Partial Module modMain
 
         Try
             Select Case viewMode
-                Case 2  'file view
+                Case DOWNLOAD_FILE_VIEW
                     ' Root node text already ends in "\", so FullPath adds a second separator
                     ' after it, e.g. "C:\" and "dev" give "C:\\dev". The Replace collapses
                     ' that back to "C:\dev". If GetFiles fails, displayInfo becomes False and
                     ' the list stays empty.
                     fileFolders = System.IO.Directory.GetFiles(selNode.FullPath.Replace("\\", "\").Replace("/\", "/"))
-                Case 3    'project view
+                Case DOWNLOAD_PROJECT_VIEW
                     fileFolders = System.IO.Directory.GetFiles(selNode.FullPath.Replace("\\", "\").Replace("/\", "/"), "*.hp2")
             End Select
         Catch
@@ -69,7 +69,7 @@ Partial Module modMain
         End Try
 
         Select Case viewMode
-            Case 2, 3
+            Case DOWNLOAD_FILE_VIEW, DOWNLOAD_PROJECT_VIEW
                 If displayInfo Then
 
                     If fileFolders.Length <> 0 Then
@@ -83,9 +83,9 @@ Partial Module modMain
                             newItem.Text = toDisplay
                             Select Case viewMode
 
-                                Case 2  'file view
+                                Case DOWNLOAD_FILE_VIEW
                                     newItem.ImageIndex = 3
-                                Case 3    'project view
+                                Case DOWNLOAD_PROJECT_VIEW
                                     If CheckIfNeedToDownloadProject(aFile) Then
                                         newItem.ImageIndex = 14
                                     Else
@@ -97,7 +97,7 @@ Partial Module modMain
                     End If
 
                 End If
-            Case 4
+            Case DOWNLOAD_FILE_FROM_CALC_VIEW
                 ' Lists only variables that came from the calculator and were changed since.
                 If gvarEditorPage <> 0 Then
                     updated_var_cnt = False
@@ -149,7 +149,7 @@ Partial Module modMain
         hp4xdev2frm.listViewHP4XDEV2.EndUpdate()
         ' In view 4 the list is swapped for a label when nothing qualifies. Views 2 and 3
         ' leave the label as it was.
-        If viewMode = 4 Then
+        If viewMode = DOWNLOAD_FILE_FROM_CALC_VIEW Then
             If Not updated_var_cnt Then
                 hp4xdev2frm.listViewHP4XDEV2.Enabled = False
                 hp4xdev2frm.listViewHP4XDEV2.Visible = False
@@ -490,10 +490,10 @@ end_function:
 
             ' The stored size is swapped between 1 and 2 before Change_Preview_Size; any other
             ' value becomes 1.
-            If previewSize = 1 Then
-                previewSize = 2
+            If previewSize = GROB_PREVIEW_SIZE_SMALL Then
+                previewSize = GROB_PREVIEW_SIZE_LARGE
             Else
-                previewSize = 1
+                previewSize = GROB_PREVIEW_SIZE_SMALL
             End If
 
             Change_Preview_Size()

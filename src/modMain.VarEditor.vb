@@ -372,7 +372,7 @@ Partial Module modMain
                 hp4xdev2frm.tabVarEditor.TabPages.Item(mySelectedIndex).ImageIndex = 4
             End If
 
-            If vareditorinfo(mySelectedIndex).fromCalc Then SetUpView(4)
+            If vareditorinfo(mySelectedIndex).fromCalc Then SetUpView(DOWNLOAD_FILE_FROM_CALC_VIEW)
 
             ' The new length becomes the baseline for the next comparison.
             vareditorinfo(mySelectedIndex).charCnt = myRichTextBox.TextLength
@@ -386,11 +386,11 @@ Partial Module modMain
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
 
             'for now no variables are to be dragged into calculator
-            If ((dropDataSource = 1) And (Not (viewMode = 2))) Then
+            If ((dropDataSource = 1) And (Not (viewMode = DOWNLOAD_FILE_VIEW))) Then
                 e.Effect = DragDropEffects.None
             Else
                 e.Effect = DragDropEffects.All
-                If viewMode = 4 Then
+                If viewMode = DOWNLOAD_FILE_FROM_CALC_VIEW Then
                     dropDataSource = 0
                 End If
 
@@ -443,7 +443,7 @@ Partial Module modMain
 
 
         'close project grob view if already opened and any other opened variables
-        SetToolView(1)
+        SetToolView(VIEW_VAR_EDITOR)
         ' At most one "Project Grobs" tab is kept. Exit For is needed because closing a tab shifts
         ' the indices of the tabs after it.
         For i = 0 To gvarEditorPage - 1
@@ -638,7 +638,7 @@ Partial Module modMain
         gFindSi = -1
         gFindNew = True
 
-        SetToolView(1)
+        SetToolView(VIEW_VAR_EDITOR)
 
     End Sub
 
@@ -708,7 +708,7 @@ Partial Module modMain
         gFindSi = -1
         gFindNew = True
 
-        SetToolView(1)
+        SetToolView(VIEW_VAR_EDITOR)
 
         myRichTextBox.Focus()
 

@@ -64,7 +64,7 @@ Partial Module modMain
                     ' brings its tab to the front rather than opening a second copy.
                     If UCase(vareditorinfo(ir).filePath).Replace("/", "\") = UCase(fnfull).Replace("/", "\") Then
                         ffound = False
-                        SetToolView(1)
+                        SetToolView(VIEW_VAR_EDITOR)
                         hp4xdev2frm.tabVarEditor.SelectedIndex = ir
                         Exit For
                     End If

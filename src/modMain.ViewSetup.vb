@@ -238,7 +238,7 @@ Partial Module modMain
                 If Mid(sTemp, 1, 4) = "GROB" Then
                     ' The grob editor is already shown before the prompt, so Cancel leaves the
                     ' tool view switched.
-                    SetToolView(2)                           'switches to grob editor
+                    SetToolView(VIEW_GROB_EDITOR)
                     If mpx = 0 Then
                         ' 305 = 256 + 48 + 1: OK/Cancel buttons, exclamation icon, Cancel as the
                         ' default button.
@@ -278,7 +278,7 @@ Partial Module modMain
 
         'load the grob
         If vareditorinfo(tabIndex).isGrob And Not hp4xdev2frm.tabVarEditor.TabPages(tabIndex).Text = "Project Grobs" AndAlso Not vareditorinfo(tabIndex).isReadOnly Then
-            SetToolView(2)
+            SetToolView(VIEW_GROB_EDITOR)
 
                 ' True is -1 in VB, so assigning False below marks the grob space as available
                 ' again.
@@ -462,13 +462,13 @@ Partial Module modMain
     Public Sub SetUpView(ByVal viewType As Integer)
         'remove old margin images
         Select Case viewMode
-            Case 1
+            Case PROJECT_VIEW
                 hp4xdev2frm.pictBoxProjectView.Image = hp4xdev2frm.imgLstView0.Images(0)
-            Case 3
+            Case DOWNLOAD_PROJECT_VIEW
                 hp4xdev2frm.pictBoxDownloadProjView.Image = hp4xdev2frm.imgLstView0.Images(2)
-            Case 2
+            Case DOWNLOAD_FILE_VIEW
                 hp4xdev2frm.pictBoxDownloadFileView.Image = hp4xdev2frm.imgLstView0.Images(4)
-            Case 4
+            Case DOWNLOAD_FILE_FROM_CALC_VIEW
                 hp4xdev2frm.pictBoxFromToCalcView.Image = hp4xdev2frm.imgLstView0.Images(6)
         End Select
 
@@ -478,12 +478,12 @@ Partial Module modMain
         hp4xdev2frm.treeViewHP4XDEV2.Enabled = True 'enable tree view
 
         Select Case viewMode
-            Case 1                                          'project view
+            Case PROJECT_VIEW
                 SetUpProjectView()
                 hp4xdev2frm.pictBoxProjectView.Image = hp4xdev2frm.imgLstView0.Images(1)
                 hp4xdev2frm.lblRecentProjects.Visible = True
 
-            Case 3                                          'download project view
+            Case DOWNLOAD_PROJECT_VIEW
                 hp4xdev2frm.lblRecentProjects.Visible = False
                 SetUpListViewForDownloadProject()
                 hp4xdev2frm.pictBoxDownloadProjView.Image = hp4xdev2frm.imgLstView0.Images(3)
@@ -498,12 +498,12 @@ Partial Module modMain
 
                 Display_File_Or_Project_View(hp4xdev2frm.treeViewHP4XDEV2.SelectedNode)
 
-            Case 2                                          'download file view
+            Case DOWNLOAD_FILE_VIEW
                 hp4xdev2frm.lblRecentProjects.Visible = False
                 SetUpListViewForDownloadFile()
                 hp4xdev2frm.pictBoxDownloadFileView.Image = hp4xdev2frm.imgLstView0.Images(5)
                 Display_File_Or_Project_View(hp4xdev2frm.treeViewHP4XDEV2.SelectedNode)
-            Case 4                                          'view files modified from calculator
+            Case DOWNLOAD_FILE_FROM_CALC_VIEW 'view files modified from calculator
                 hp4xdev2frm.lblRecentProjects.Visible = False
                 hp4xdev2frm.treeViewHP4XDEV2.Enabled = False
                 hp4xdev2frm.treeViewHP4XDEV2.Visible = False
@@ -522,16 +522,16 @@ Partial Module modMain
     Public Sub SetToolView(ByVal toolType As Integer)
         'remove old margin images
         Select Case toolMode
-            Case 1
+            Case VIEW_VAR_EDITOR
                 hp4xdev2frm.pictBoxViewVarEditor.Image = hp4xdev2frm.imgLstView0.Images(10)
-            Case 2
+            Case VIEW_GROB_EDITOR
                 hp4xdev2frm.pictBoxViewGrobEditor.Image = hp4xdev2frm.imgLstView0.Images(12)
         End Select
 
         toolMode = toolType
 
         Select Case toolMode
-            Case 1
+            Case VIEW_VAR_EDITOR
                 hp4xdev2frm.pictBoxViewVarEditor.Image = hp4xdev2frm.imgLstView0.Images(11)
                 hp4xdev2frm.panelGrobEditor.Enabled = False                 'disable grob editor
                 hp4xdev2frm.panelGrobEditor.Visible = False                 'hide grob editor
@@ -547,7 +547,7 @@ Partial Module modMain
                     End If
                 End If
 
-            Case 2
+            Case VIEW_GROB_EDITOR
                 hp4xdev2frm.pictBoxViewGrobEditor.Image = hp4xdev2frm.imgLstView0.Images(13)
                 hp4xdev2frm.panelVarEditor.Enabled = False                 'disable var editor
                 hp4xdev2frm.panelVarEditor.Visible = False                 'hide var editor
