@@ -62,7 +62,7 @@ Partial Public Class hp4xdev2Form
         ' Clicking a tab focuses the page's first control, the editor box, so typing continues
         ' there.
         If hp4xdev2frm.tabVarEditor.SelectedIndex = -1 Then Exit Sub
-        CType(hp4xdev2frm.tabVarEditor.TabPages.Item(hp4xdev2frm.tabVarEditor.SelectedIndex), Control).Controls(0).Focus()
+        hp4xdev2frm.tabVarEditor.TabPages.Item(hp4xdev2frm.tabVarEditor.SelectedIndex).Controls(0).Focus()
     End Sub
     Private Sub pictBoxVarEditorCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictBoxVarEditorCut.Click
         Cut_Var()
@@ -89,7 +89,7 @@ Partial Public Class hp4xdev2Form
         Dim tabIndex As Integer = hp4xdev2frm.tabVarEditor.SelectedIndex
         Dim txtBox As Windows.Forms.RichTextBox
         Try
-            txtBox = CType(CType(hp4xdev2frm.tabVarEditor.TabPages.Item(tabIndex), Control).Controls(0), Windows.Forms.RichTextBox)
+            txtBox = CType(hp4xdev2frm.tabVarEditor.TabPages.Item(tabIndex).Controls(0), Windows.Forms.RichTextBox)
             If e.KeyCode = Keys.Tab Then
                 txtBox.SelectedText = "    "
                 e.Handled = True
@@ -319,7 +319,7 @@ Partial Public Class hp4xdev2Form
         Dim directories() As String
         Dim subDirectories() As String
 
-        Dim y, lenstr As Object
+        Dim y, lenstr As Integer
         y = 0
 
         Dim nodes As TreeNodeCollection
@@ -383,7 +383,7 @@ Partial Public Class hp4xdev2Form
 
                         str = VB.Mid(folder2, lenstr, Len(folder2) - lenstr + 1)
 
-                        nodeSource.Nodes(CInt(y)).Nodes.Add(New TreeNode(str))
+                        nodeSource.Nodes(y).Nodes.Add(New TreeNode(str))
                     Next
                 End If
 
@@ -438,7 +438,6 @@ Partial Public Class hp4xdev2Form
             Dim str As String
             Dim projectName As String
             Dim vDate As String
-            Dim msgResult As Object
             Dim updatedCount As Integer
             Dim updatedVarFullName(0) As String
             Dim updatedVarName(0) As String
@@ -479,7 +478,7 @@ Partial Public Class hp4xdev2Form
                         If Mid(downloadProjectPath, Len(downloadProjectPath) - 3, 4) = ".hpx" Then ' Old project format
                             Last_Modified = #1/1/1990#
                             Calc_File_Count = 0
-                            msgResult = MessageBox.Show("Old Project Verson:" & vbNewLine & "Please open and save as new .hp2 project first.", _
+                            MessageBox.Show("Old Project Verson:" & vbNewLine & "Please open and save as new .hp2 project first.", _
                             "Download Project To HP", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                             Exit Try
                         End If
@@ -488,7 +487,7 @@ Partial Public Class hp4xdev2Form
                         ' stale files are not downloaded. The tree joins its path with "\" while a
                         ' dialog under Mono gives "/", so both are compared with "\".
                         If downloadProjectPath.Replace("/", "\") = projectPath.Replace("/", "\") And projectUpdated = True Then
-                            msgResult = MessageBox.Show("Please save project first!", "Download Project To HP", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
+                            MessageBox.Show("Please save project first!", "Download Project To HP", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         Else
 
                             ' lenStr - 2 is the length up to, but not including, the last
@@ -571,13 +570,13 @@ Partial Public Class hp4xdev2Form
                             End If
                             ' No entry passed the date test, so the download is skipped instead of
                             ' dropping an empty list.
-                            If okToDrag = False Then msgResult = MessageBox.Show("Download project to HP operation skipped!" & vbNewLine & _
+                            If okToDrag = False Then MessageBox.Show("Download project to HP operation skipped!" & vbNewLine & _
                             "Project is up-to-date in calculator", "Download Project To HP", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                         End If
                     Catch
                         ' Any read failure ends here, including a truncated or malformed project
                         ' file. Nothing is dragged.
-                        MsgBox("Error opening HP4X project!", 48, "Open Project")
+                        MsgBox("Error opening HP4X project!", MsgBoxStyle.Exclamation, "Open Project")
                         okToDrag = False
                     Finally
                         FileClose(1)
@@ -613,10 +612,10 @@ Partial Public Class hp4xdev2Form
                         Next
                         ' After Exit For, x is the index of the matching tab. Its current text is
                         ' written over the file before the path is offered for the drop.
-                        rTxtBox = CType(CType(hp4xdev2frm.tabVarEditor.TabPages.Item(x), Control).Controls(0), Windows.Forms.RichTextBox)
+                        rTxtBox = CType(hp4xdev2frm.tabVarEditor.TabPages.Item(x).Controls(0), Windows.Forms.RichTextBox)
                         ' Saved as plain text, so any rich-text formatting in the editor is not
                         ' written.
-                        rTxtBox.SaveFile(fileName, CType(RichTextBoxStreamType.PlainText, RichTextBoxStreamType))
+                        rTxtBox.SaveFile(fileName, RichTextBoxStreamType.PlainText)
                         ReDim Preserve fileList(y)
                         fileList(y) = fileName
                         y = y + 1
@@ -633,7 +632,7 @@ Partial Public Class hp4xdev2Form
 
                 ' DoDragDrop does not return until the drop finishes or is cancelled. Everything
                 ' after it sees the final state.
-                Dim dragresult As Object = listViewHP4XDEV2.DoDragDrop(drgDropObj, DragDropEffects.All) ' Do the drag/drop operation
+                listViewHP4XDEV2.DoDragDrop(drgDropObj, DragDropEffects.All) ' Do the drag/drop operation
 
                 ' Bookkeeping runs only for a drop that set gDragDropValidDrop. A cancelled drag
                 ' leaves the download record and the updated marks unchanged.

@@ -269,7 +269,7 @@ Partial Public Class hp4xdev2Form
                     d = mvyy + (picky1 - picky0)
                     ' The moved shadow must stay inside columns 1..131 and rows 1..64; a
                     ' position past these bounds is ignored and the last valid shadow stays.
-                    If mvxx >= 1 And mvyy >= 1 And t <= 131 And d <= 64 Then
+                    If mvxx >= 1 And mvyy >= 1 And t <= GRID_X_CELL And d <= GRID_Y_CELL Then
                         If smvx0 <> 0 Then grobSpace.DrawRectangle(hp4xdev2PenGrid, (smvx0 - 1) * 4, (smvy0 - 1) * 3, (smvx1 - smvx0 + 1) * 4, (smvy1 - smvy0 + 1) * 3)
                         smvx0 = mvxx : smvy0 = mvyy : smvx1 = t : smvy1 = d
                         grobSpace.DrawRectangle(hp4xdev2PenPickUp, (smvx0 - 1) * 4, (smvy0 - 1) * 3, (smvx1 - smvx0 + 1) * 4, (smvy1 - smvy0 + 1) * 3)

@@ -574,12 +574,7 @@ Module modGrob
 
         Dim ix, iy As Integer
 
-        Dim pjm, m1, m2, n, title
-
-        title = "HP4X GROB Editor"
-        ' 305 is OkCancel (1) + Exclamation (48) + DefaultButton2 (256), so Cancel is the default
-        ' button.
-        n = 305 'OK/Cancel buttons of the messagebox
+        Dim m2 As String
 
         If pickx0 = 0 Then
             m2 = "Do you want to clear the work space?"
@@ -587,9 +582,8 @@ Module modGrob
             m2 = "Do you want to clear the selected display area?"
         End If
 
-        pjm = MsgBox(m2, n, title)
-
-        If pjm = MsgBoxResult.Ok Then 'OK
+        ' Cancel is the default button.
+        If MsgBox(m2, MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton2, "HP4X GROB Editor") = MsgBoxResult.Ok Then
 
             If pickx0 <> 0 Then 'display area selected
 
@@ -699,16 +693,8 @@ Module modGrob
     Public Sub Change_Color()
 
         Dim ix, iy As Integer
-        Dim pjm, m1, m2, n, title
 
-        title = "HP4X GROB Editor"
-
-        n = 305 'OK/Cancel buttons
-        m2 = "Change the color of grob pixels to selected color?"
-
-        pjm = MsgBox(m2, n, title)
-
-        If pjm = MsgBoxResult.Ok Then
+        If MsgBox("Change the color of grob pixels to selected color?", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton2, "HP4X GROB Editor") = MsgBoxResult.Ok Then
 
             Dim x1 As Integer = 1
             Dim y1 As Integer = 1
@@ -822,13 +808,8 @@ Module modGrob
 
     Public Sub Move_Grob()
 
-        Dim m0, m1, m2, n, title
-
-        title = "Move GROB"
-
         If pickx0 = 0 Then
-            m2 = "No region selected!"
-            n = MsgBox(m2, MsgBoxStyle.Exclamation, title)
+            MsgBox("No region selected!", MsgBoxStyle.Exclamation, "Move GROB")
 
         Else
             ' DrawGrob 3 makes Cut_Grob keep the selection and Paste_Grob keep the load point.
@@ -936,7 +917,7 @@ Module modGrob
 
     Public Sub process_key_press_for_grob_editor(ByVal k As Integer)
 
-        Dim sx, sy, swd, sht, cx, cy, sxf, syf, sxs, sys, sxend, syend As Integer
+        Dim sx, sy, sxf, syf, sxs, sys As Integer
 
         'handles keyboard entry in grob editor worksheet
 

@@ -43,7 +43,7 @@ Partial Module modMain
 						gFindNew = False
 					ElseIf gFindFirstIndx = findindx Then
 						If gFindScope = 1 Then
-							MsgBox("Find reached the starting point of the search of variable!", 48, "Find")
+							MsgBox("Find reached the starting point of the search of variable!", MsgBoxStyle.Exclamation, "Find")
 						End If
 						gFindEnd = True
 						Search_Current_Var = False
@@ -65,7 +65,7 @@ Partial Module modMain
 						' is already at that end, the search is over.
 						If vareditorinfo(tabindx).searchIndx >= rtb.Text.Length Then
 							If gFindScope = 1 Then
-								MsgBox("Find reached the starting point of the search of variable!", 48, "Find")
+								MsgBox("Find reached the starting point of the search of variable!", MsgBoxStyle.Exclamation, "Find")
 							End If
 							gFindEnd = True
 						Else
@@ -77,7 +77,7 @@ Partial Module modMain
 					Else
 						If vareditorinfo(tabindx).searchIndx = 0 Then
 							If gFindScope = 1 Then
-								MsgBox("Find reached the starting point of the search of variable!", 48, "Find")
+								MsgBox("Find reached the starting point of the search of variable!", MsgBoxStyle.Exclamation, "Find")
 							End If
 							gFindEnd = True
 						Else
@@ -163,14 +163,14 @@ Partial Module modMain
 		On Error Resume Next
 		Dim success As Boolean
 		Dim changedpickborder As Boolean
-		Dim FileName As Object
-		Dim PathLength As Object
-		Dim PathNameGrob As Object
-		Dim searchname As Object
-		Dim index As Object
+		Dim FileName As String
+		Dim PathFolderGrob As String
+		Dim PathNameGrob As String
+		Dim searchname As String
+		Dim index As Integer
 		Dim answer As Object
-		Dim endindex As Object
-		Dim start As Object
+		Dim endindex As Integer
+		Dim start As Integer
 
 		success = False
 		changedpickborder = False
@@ -184,8 +184,8 @@ Partial Module modMain
 			End If
 			pickx0 = 1
 			picky0 = 1
-			pickx1 = 131
-			picky1 = 64
+			pickx1 = GRID_X_CELL
+			picky1 = GRID_Y_CELL
 			changedpickborder = True
 		End If
 
@@ -263,8 +263,8 @@ Partial Module modMain
 					endindex = FileName.LastIndexOfAny("\/".ToCharArray()) + 2
 					PathNameGrob = Mid(FileName, endindex, Len(FileName) - endindex + 1)
 					' Folder part without its trailing backslash.
-					PathLength = Mid(FileName, 1, endindex - 2)
-					Add_Var(PathLength, PathNameGrob)
+					PathFolderGrob = Mid(FileName, 1, endindex - 2)
+					Add_Var(PathFolderGrob, PathNameGrob)
 				End If
 			End If
 
@@ -381,11 +381,8 @@ Partial Module modMain
 
 	Public Sub OpenGrob()
 		On Error Resume Next
-		Dim [cstr] As Object
-		Dim msgtext As Object
-		Dim iconstyle As Object
-		Dim msgtitle As Object
-		Dim answer As Object
+		Dim grobFile As String
+		Dim answer As DialogResult
 
 		'''''''''''''''''
 		'Ask user if it ok to load into empty space
@@ -394,33 +391,30 @@ Partial Module modMain
 		hp4xdev2frm.OpenFileDialogHP4XVar.Title = "Open HP4X GROB Variable"
 		hp4xdev2frm.OpenFileDialogHP4XVar.ShowDialog()
 		If hp4xdev2frm.OpenFileDialogHP4XVar.FileName <> "" Then
-			[cstr] = hp4xdev2frm.OpenFileDialogHP4XVar.FileName
+			grobFile = hp4xdev2frm.OpenFileDialogHP4XVar.FileName
 
-			If Not CheckIfGrob([cstr]) Then
-				MsgBox("Invalid GROB file", 48, "Open GROB")
+			If Not CheckIfGrob(grobFile) Then
+				MsgBox("Invalid GROB file", MsgBoxStyle.Exclamation, "Open GROB")
 				Exit Sub
 			End If
 
 			' -1 is True.
 			If grob_dirty = -1 Then
 				answer = MessageBox.Show("GROB Space has been edited." & Chr(13) & Chr(10) & "OK to load GROB file?", "Load GROB", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
-				If answer = MsgBoxResult.No Then
+				If answer = DialogResult.No Then
 					Exit Sub
 				End If
 			End If
 
 			' mpx = 0 means no load point has been chosen.
 			If mpx = 0 Then
-				iconstyle = MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation
-				msgtext = "Will load at (0,0)"
-				msgtitle = "No load point selected!"
-				If MsgBox(msgtext, CInt(iconstyle), msgtitle) = MsgBoxResult.Cancel Then
+				If MsgBox("Will load at (0,0)", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, "No load point selected!") = MsgBoxResult.Cancel Then
 					Exit Sub
 				End If
 			End If
 
 
-			Read_GrobData([cstr], False)
+			Read_GrobData(grobFile, False)
 
 			grob_dirty = False
 		End If

@@ -69,8 +69,8 @@ Partial Module modMain
             If mpx = 0 Then tmpy = 1 Else tmpy = mpy
         End If
         ' Rows past 64 are clipped and their data is never read.
-        If tmpy + htrim - 1 > 64 Then
-            lastRow = 64
+        If tmpy + htrim - 1 > GRID_Y_CELL Then
+            lastRow = GRID_Y_CELL
         Else
             lastRow = tmpy + htrim - 1
         End If
@@ -81,7 +81,7 @@ Partial Module modMain
                 tmppos = tmppos + 1
 
                 'if the column is out of range for a grob, skip processing this column in the grob
-                If pixx <= 131 Then
+                If pixx <= GRID_X_CELL Then
                     ' Each character is one uppercase hex digit: '0'-'9' give 0-9 and 'A'-'F' give
                     ' 10-15 (65 - 55 = 10).
                     If Col_value < 65 Then Col_value = Col_value - 48 Else Col_value = Col_value - 55
@@ -93,14 +93,14 @@ Partial Module modMain
                         ' row and ignores the last 6.
                         If pixx - tmpx + 1 <= wtrim Then
                             If (Col_value And System.Math.Pow(2, bit)) Then
-                                If pixx <= 131 Then
+                                If pixx <= GRID_X_CELL Then
                                     If eflag = False Then 'load grob cell and display
                                         grob_cells(pixx, y) = On_or_off(1, pixx, y)
                                     Else 'load just the edit grob cell, no display b/c when editing a grob, you always work in the picture box
                                         egrob_cells(pixx, y) = On_or_off(1, pixx, y)
                                     End If
                                 End If
-                            ElseIf pixx <= 131 Then
+                            ElseIf pixx <= GRID_X_CELL Then
                                 If eflag = False Then 'load grob cell and display
                                     grob_cells(pixx, y) = On_or_off(0, pixx, y)
                                 Else 'load just the edit grob cell, no display b/c when editing a grob, you always work in the picture box
@@ -121,8 +121,8 @@ Partial Module modMain
             dhgt = htrim
             ' The dirty region is clipped to the same limits: tmpx 120 with width 20 gives dwid
             ' 12.
-            If tmpx + wtrim - 1 > 131 Then dwid = 131 - tmpx + 1
-            If tmpy + htrim - 1 > 64 Then dhgt = 64 - tmpy + 1
+            If tmpx + wtrim - 1 > GRID_X_CELL Then dwid = GRID_X_CELL - tmpx + 1
+            If tmpy + htrim - 1 > GRID_Y_CELL Then dhgt = GRID_Y_CELL - tmpy + 1
 
             If fname = "" Then
                 loadedGraphic = False
@@ -140,7 +140,7 @@ Partial Module modMain
                             Input(1, rgb_green)
                             Input(1, rgb_blue)
                             pcolor = Color.FromArgb(rgb_transparency, rgb_red, rgb_green, rgb_blue)
-                            If y <= 64 Then grob_colors(i, y) = pcolor
+                            If y <= GRID_Y_CELL Then grob_colors(i, y) = pcolor
                         Next y
                     Next i
                     loadedGraphic = True
@@ -199,7 +199,7 @@ Partial Module modMain
         End Try
         'Take out variable name since it is already part of the variable name in TOOLS
         If Mid(fileStr, 1, 8) = "%%HP: T(" Then
-            fileStr = Mid(fileStr, 21, VB.Len(fileStr) - SHAREDWARE_VERSION_NOTICE_TIME)
+            fileStr = Mid(fileStr, 21, VB.Len(fileStr) - 20)
         End If
         ' Replaces the current selection, or inserts at the cursor when nothing is selected.
         rtext.SelectedText = fileStr
@@ -215,9 +215,7 @@ Partial Module modMain
         rtext = hp4xdev2frm.tabVarEditor.TabPages.Item(tabIdx).Controls(0)
         ' pickx0 of 0 is taken to mean no region has been selected.
         If pickx0 = 0 Then
-            Dim temp1 As Object = "No region selected!"
-            Dim temp2 As Object = "Insert HP4X GROB"
-            Dim retval As Object = MsgBox(temp1, MsgBoxStyle.Exclamation, temp2)
+            MsgBox("No region selected!", MsgBoxStyle.Exclamation, "Insert HP4X GROB")
             Exit Sub
         End If
         rtext.SelectedText = GetGrobStr()
@@ -236,8 +234,7 @@ Partial Module modMain
         'check if updatd. save first before proceeding with the new project
         If projectUpdated Then
             ' Only OK or Cancel is offered: OK saves and continues, and a failed save also aborts.
-            Dim tmp As Object = MessageBox.Show("Current project '" & tprjname & "' has been change." & vbCrLf & "Save current project first?", "Open Project", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
-            If tmp = DialogResult.Cancel Then Exit Sub
+            If MessageBox.Show("Current project '" & tprjname & "' has been change." & vbCrLf & "Save current project first?", "Open Project", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Cancel Then Exit Sub
             If Not SaveProject(False) Then Exit Sub
         End If
         CloseAllPrjVars(False)
@@ -258,7 +255,7 @@ Partial Module modMain
 
     'Open a project HP4XDev2 .hp2 or hp4xdev .hpx
     Public Sub OpenProject(ByVal pfile As String)
-        Dim result As Object
+        Dim result As DialogResult
         Dim fn As String
         Dim prjname As String
         If Not Save_All_Vars() Then Exit Sub
@@ -315,7 +312,7 @@ Partial Module modMain
             ' "C:\p\Game.hp2" gives "C:\p\Game", the last "\" is at index 4, startPos is 6, and
             ' the result is "Game". With no backslash the whole string is kept.
             projectName = Mid(fprojName, 1, VB.Len(fprojName) - 4)
-            Dim startPos As Object = projectName.LastIndexOfAny("\/".ToCharArray()) + 2
+            Dim startPos As Integer = projectName.LastIndexOfAny("\/".ToCharArray()) + 2
             projectName = Mid(projectName, startPos, VB.Len(projectName) - startPos + 1)
             hp4xdev2frm.lblProjectName.Text = projectName
             hp4xdev2ToolTip.SetToolTip(hp4xdev2frm.lblProjectName, fprojName)
@@ -413,8 +410,7 @@ Partial Module modMain
         Dim mnuRecentProjects As System.Windows.Forms.MenuItem
         Dim pnlrecentprojects As System.Windows.Forms.Panel
 
-        Dim tmp As Object = MessageBox.Show("Do you want to clear the recent projects history?", "Recent Projects History", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
-        If tmp <> DialogResult.OK Then Exit Sub
+        If MessageBox.Show("Do you want to clear the recent projects history?", "Recent Projects History", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) <> DialogResult.OK Then Exit Sub
 
         mnuRecentProjects = hp4xdev2frm.menuItemRecentProjects
 
@@ -455,8 +451,8 @@ Partial Module modMain
         Dim i2 As Integer
         Dim ptbox As System.Windows.Forms.PictureBox
         Dim lbl As System.Windows.Forms.Label
-        Dim cntr As Object
-        Dim rowOffset As Object
+        Dim cntr As Integer
+        Dim rowOffset As Integer
         Dim Name As String
 
         rowOffset = 8
@@ -479,7 +475,7 @@ Partial Module modMain
             ptbox.Width = 42
             ptbox.Height = 15
             ' Images cycle through indices 0 to 4, so the image list needs at least five images.
-            ptbox.Image = hp4xdev2frm.imgLstRecentProjects.Images(CInt(cntr))
+            ptbox.Image = hp4xdev2frm.imgLstRecentProjects.Images(cntr)
             ptbox.Tag = gRecentProjects(i)
             cntr = cntr + 1
             If cntr > 4 Then cntr = 0
@@ -503,7 +499,7 @@ Partial Module modMain
             'add tooltip to path of the project
             hp4xdev2ToolTip.SetToolTip(lbl, gRecentProjects(i))
             ' Rows are 20 pixels apart, starting at 8: 8, 28, 48 and so on.
-            rowOffset = rowOffset + SHAREDWARE_VERSION_NOTICE_TIME
+            rowOffset = rowOffset + 20
             AddHandler ptbox.DoubleClick, AddressOf pictBoxrp_Double_Click
             AddHandler lbl.DoubleClick, AddressOf lblrp_Double_Click
             objPanelRecentProjects.Controls.Add(ptbox)

@@ -378,7 +378,7 @@ Partial Module modMain
     ''' </summary>
     Public Function SaveProjectFile(ByVal fprojName As String) As Boolean
         Dim i As Integer
-        Dim nm_end As Object
+        Dim nm_end As Integer
         Dim prj_path As String
         Try
             FileOpen(1, fprojName, OpenMode.Output)

@@ -37,7 +37,7 @@ Partial Module modMain
         Dim newItem As ListViewItem
         Dim fileFolders() As String
         Dim aFile, toDisplay, outPut As String
-        Dim indx, slashIndx As Object
+        Dim indx, slashIndx As Integer
         Dim varIndx As Integer
         Dim updated_var_cnt As Boolean
 
@@ -78,7 +78,7 @@ Partial Module modMain
                             ' just after the last "\". For "C:\a\x.hp" the slash is at 4, indx
                             ' is 6 and Mid returns the 4 characters "x.hp".
                             indx = aFile.LastIndexOfAny("\/".ToCharArray()) + 2
-                            toDisplay = Mid(aFile, CType(indx, Integer), Len(aFile) - indx + 1)
+                            toDisplay = Mid(aFile, indx, Len(aFile) - indx + 1)
                             newItem = New ListViewItem()
                             newItem.Text = toDisplay
                             Select Case viewMode
@@ -107,7 +107,7 @@ Partial Module modMain
                             newItem = New ListViewItem()
                             aFile = vareditorinfo(varIndx).filePath
                             slashIndx = aFile.LastIndexOfAny("\/".ToCharArray()) + 2
-                            outPut = Mid(aFile, CType(slashIndx, Integer), Len(aFile) - slashIndx + 1)
+                            outPut = Mid(aFile, slashIndx, Len(aFile) - slashIndx + 1)
 
                             'HP4xdev2 save variables fetched from calculator
                             'with or without .txt extensions.  Current code
@@ -170,12 +170,12 @@ Partial Module modMain
         Dim aRichTxtBx As New RichTextBox
         Dim varStream As FileStream
         Dim outPut, fileExist As String
-        Dim slashIndx As Object
+        Dim slashIndx As Integer
         Dim response As DialogResult
 
         slashIndx = sourceFilePath.LastIndexOfAny("\/".ToCharArray()) + 2
 
-        outPut = Mid(sourceFilePath, CType(slashIndx, Integer), Len(sourceFilePath) - slashIndx + 1)
+        outPut = Mid(sourceFilePath, slashIndx, Len(sourceFilePath) - slashIndx + 1)
 
         'HP4xdev2 save variables fetched from calculator
         'with or without .txt extensions.  Current code

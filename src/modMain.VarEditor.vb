@@ -664,8 +664,8 @@ Partial Module modMain
         myRichTextBox.Top = tp.Top
         myRichTextBox.Left = tp.Left
         myRichTextBox.AutoSize = True
-        myRichTextBox.Anchor = CType(AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right _
-        Or AnchorStyles.Bottom, System.Windows.Forms.AnchorStyles)
+        myRichTextBox.Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right _
+        Or AnchorStyles.Bottom
         myRichTextBox.Dock = DockStyle.Fill
         myRichTextBox.BorderStyle = BorderStyle.None
         myRichTextBox.Multiline = True

@@ -133,7 +133,7 @@ Partial Module modMain
         Dim si As Integer
         Dim p As String
         Dim fullpath As String
-        Dim ans As Object
+        Dim ans As DialogResult
         Dim c As String
         Dim ir As Integer
         Dim varFromProject As String
@@ -356,8 +356,7 @@ Partial Module modMain
     Public Sub Close_One_Var(ByVal ii As Integer, ByVal si As Integer)
         'Close a variable file from an individual editor
         Dim msg As String
-        Dim ans As Object
-        Dim frm As DialogResult
+        Dim ans As DialogResult
         Dim ir As Integer
         Dim rtb As RichTextBox
         Dim lb As Label
@@ -375,7 +374,7 @@ Partial Module modMain
         ' Only edited text variables ask before closing, and not while exitCloseVar is set;
         ' graphic editors close without asking.
         If Not vareditorinfo(ii).isGrob And Not exitCloseVar Then
-            frm = DialogResult.Yes
+            ans = DialogResult.Yes
             If vareditorinfo(ii).updated Then
                 msg = vareditorinfo(ii).filePath
                 If msg = "" Then
@@ -383,9 +382,8 @@ Partial Module modMain
                 End If
                 ans = MessageBox.Show(msg & " has been edited." & vbCrLf & _
                                       "OK to close variable?", "Close Var", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
-                frm = ans
             End If
-            If frm = DialogResult.No Then
+            If ans = DialogResult.No Then
                 vareditorinfo(ii).disposed = False
                 Exit Sub
             End If
@@ -400,7 +398,7 @@ Partial Module modMain
                 ' Each Dispose removes the control from the page, so the next one moves to index
                 ' 0. The count is read once when the loop starts, so every control is disposed.
                 For ir = 1 To hp4xdev2frm.tabVarEditor.TabPages(si).Controls.Count
-                    ct = CType(hp4xdev2frm.tabVarEditor.TabPages(si).Controls.Item(0), Control)
+                    ct = hp4xdev2frm.tabVarEditor.TabPages(si).Controls.Item(0)
                     ct.Dispose()
                 Next
                 hp4xdev2frm.tabVarEditor.TabPages(si).Dispose()

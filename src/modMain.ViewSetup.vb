@@ -14,7 +14,7 @@ Partial Module modMain
     ''' array length.
     ''' </summary>
     Public Function ReadProjectFile(ByVal fprojName As String) As Boolean
-        Dim i As Object
+        Dim i As Integer
         Dim ProjectPath2 As String
         Dim D_str As String
 
@@ -38,7 +38,7 @@ Partial Module modMain
             ' Mid is 1-based, so taking i - 2 characters keeps everything before the last
             ' backslash. For "C:\proj\a.hpp" LastIndexOf gives 7, i is 9, and the folder is
             ' "C:\proj".
-            ProjectPath2 = Mid(fprojName, 1, CInt(i - 2))
+            ProjectPath2 = Mid(fprojName, 1, i - 2)
 
             'set project file mod date
             If Not oldProj Then
@@ -217,10 +217,6 @@ Partial Module modMain
         Dim sTemp As String
         Dim tabIndex As Integer
         Dim rtb As RichTextBox
-        Dim Msg As Object
-        Dim Style As Object
-        Dim Title As Object
-        Dim Response As Object
 
         'Get current tab
         tabIndex = hp4xdev2frm.tabVarEditor.SelectedIndex()
@@ -240,21 +236,15 @@ Partial Module modMain
                     ' tool view switched.
                     SetToolView(VIEW_GROB_EDITOR)
                     If mpx = 0 Then
-                        ' 305 = 256 + 48 + 1: OK/Cancel buttons, exclamation icon, Cancel as the
-                        ' default button.
-                        Style = 305
-                        Msg = "Will load at (0,0)"
-                        Title = "No load point selected!"
-                        Response = MsgBox(Msg, Style, Title)
-                        If Response = MsgBoxResult.Cancel Then Exit Sub    ' User chose Cancel.
+                        If MsgBox("Will load at (0,0)", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton2, "No load point selected!") = MsgBoxResult.Cancel Then Exit Sub    ' User chose Cancel.
                     End If
                     Display_Grob_From_Str(sTemp, False, "")                        ''loads col GROB. OK
                 Else
-                    Response = MsgBox("Selected code not GROB code", MsgBoxStyle.Exclamation, "Display selected GROB")
+                    MsgBox("Selected code not GROB code", MsgBoxStyle.Exclamation, "Display selected GROB")
                     Exit Sub
                 End If
             Else
-                Response = MsgBox("No code selected", MsgBoxStyle.Exclamation, "Display selected GROB")
+                MsgBox("No code selected", MsgBoxStyle.Exclamation, "Display selected GROB")
             End If
         End If
 
@@ -265,10 +255,6 @@ Partial Module modMain
     ''' read-only tabs are ignored.
     ''' </summary>
     Public Sub Edit_Grob()
-        Dim Msg As Object
-        Dim Style As Object
-        Dim Title As Object
-        Dim Response As Object
         Dim tabIndex As Integer
 
         'Get current tab
@@ -283,17 +269,11 @@ Partial Module modMain
                 ' True is -1 in VB, so assigning False below marks the grob space as available
                 ' again.
                 If grob_dirty = -1 Then                        'dirty = 0 available, -1 not available
-                    Response = MessageBox.Show("GROB Space has been edited." & vbCrLf & "OK to load GROB file?", "Load GROB", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
-                    If Response = System.Windows.Forms.DialogResult.No Then Exit Sub    ' User chose No.
+                    If MessageBox.Show("GROB Space has been edited." & vbCrLf & "OK to load GROB file?", "Load GROB", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.No Then Exit Sub    ' User chose No.
                 End If
 
-                ' 49 = 48 + 1: OK/Cancel buttons, exclamation icon, OK as the default button.
-                Style = 49
-                Msg = "Will load at (0,0)"
-                Title = "No load point selected!"
                 If mpx = 0 Then
-                    Response = MsgBox(Msg, Style, Title)
-                    If Response = MsgBoxResult.Cancel Then Exit Sub    ' User chose Cancel.
+                    If MsgBox("Will load at (0,0)", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, "No load point selected!") = MsgBoxResult.Cancel Then Exit Sub    ' User chose Cancel.
                 End If
 
             Read_GrobData(vareditorinfo(tabIndex).filePath, False)                  ''load GROB

@@ -53,7 +53,7 @@ Partial Module modMain
         Dim xpos As Integer
     End Structure
 
-    Dim myComparer As Object = New myReverserClass()
+    Dim myComparer As IComparer = New myReverserClass()
     Public hp4xcmdlst0() As String = New String() { _
     "if", "then", "else", "end", "pict", "for", "next", "rcl", "\->list", "abs", _
     "and", "beep", "blank", "box", "b\->r", "case", "cf", "chr", "crdir", "date", _
@@ -193,7 +193,7 @@ Partial Module modMain
         ' LastIndexOfAny is 0-based and Mid is 1-based, hence the +2 and -2. For "C:\app\x.exe" the
         ' last "\" is at 6, indx is 8, and Mid keeps 6 characters, "C:\app", with no trailing
         ' backslash. Under Mono the separator is "/", which is looked for as well.
-        Dim indx As Object = gCurDir.LastIndexOfAny("\/".ToCharArray()) + 2
+        Dim indx As Integer = gCurDir.LastIndexOfAny("\/".ToCharArray()) + 2
         gCurDir = Mid(gCurDir, 1, indx - 2)
 
         set_hp_header()
@@ -594,7 +594,6 @@ Partial Module modMain
     'insert select point in the current editor at the 
     'current carret position
     Public Sub Insert_Select_Point()
-        Dim mesg, warning As Object
         Dim varEditorIndx As Integer = hp4xdev2frm.tabVarEditor.SelectedIndex
 
         If varEditorIndx = -1 Then
@@ -607,9 +606,7 @@ Partial Module modMain
 
         ' Zero in mpx means no select point has been picked.
         If mpx = 0 Then
-            mesg = "No select point selected!"
-            warning = "Insert Select Point"
-            MsgBox(mesg, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, warning)
+            MsgBox("No select point selected!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Insert Select Point")
         Else
             Dim activeRTBX As RichTextBox
             activeRTBX = CType(hp4xdev2frm.tabVarEditor.TabPages(varEditorIndx).Controls(0), RichTextBox)
@@ -622,7 +619,7 @@ Partial Module modMain
     'insert either line or box in the current editor at the 
     'current carret position
     Public Sub Insert_Draw_Line_Box()
-        Dim title, mesg, activeRTBXString As Object
+        Dim activeRTBXString As String
         Dim varEditorIndx As Integer = hp4xdev2frm.tabVarEditor.SelectedIndex
 
         If varEditorIndx = -1 Then
@@ -633,11 +630,8 @@ Partial Module modMain
             Exit Sub
         End If
 
-        title = "Draw Line/Box"
-
         If pickx0 = 0 Then
-            mesg = "No region selected!"
-            MsgBox(mesg, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, title)
+            MsgBox("No region selected!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Draw Line/Box")
         Else
             Dim activeRTBX As RichTextBox
             activeRTBX = CType(hp4xdev2frm.tabVarEditor.TabPages(varEditorIndx).Controls(0), RichTextBox)
@@ -653,7 +647,7 @@ Partial Module modMain
                 activeRTBXString = activeRTBXString + " BOX"
             End If
 
-            activeRTBX.SelectedText = CStr(activeRTBXString)
+            activeRTBX.SelectedText = activeRTBXString
         End If
     End Sub
 
