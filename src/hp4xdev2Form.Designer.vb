@@ -112,7 +112,7 @@ Partial Public Class hp4xdev2Form
         Me.pictBoxVarFont = New System.Windows.Forms.PictureBox
         Me.pictBoxCloseAllVars = New System.Windows.Forms.PictureBox
         Me.pictBoxCloseVar = New System.Windows.Forms.PictureBox
-        Me.pictBoxReadyOnly = New System.Windows.Forms.PictureBox
+        Me.pictBoxReadOnly = New System.Windows.Forms.PictureBox
         Me.pictBoxVarEditorEditGrob = New System.Windows.Forms.PictureBox
         Me.pictBoxVarEditorDisplaySelectedGrob = New System.Windows.Forms.PictureBox
         Me.pictBoxVarEditorInsertGrob = New System.Windows.Forms.PictureBox
@@ -931,7 +931,7 @@ Partial Public Class hp4xdev2Form
         Me.groupBoxVarEditorTool.Controls.Add(Me.pictBoxVarFont)
         Me.groupBoxVarEditorTool.Controls.Add(Me.pictBoxCloseAllVars)
         Me.groupBoxVarEditorTool.Controls.Add(Me.pictBoxCloseVar)
-        Me.groupBoxVarEditorTool.Controls.Add(Me.pictBoxReadyOnly)
+        Me.groupBoxVarEditorTool.Controls.Add(Me.pictBoxReadOnly)
         Me.groupBoxVarEditorTool.Controls.Add(Me.pictBoxVarEditorEditGrob)
         Me.groupBoxVarEditorTool.Controls.Add(Me.pictBoxVarEditorDisplaySelectedGrob)
         Me.groupBoxVarEditorTool.Controls.Add(Me.pictBoxVarEditorInsertGrob)
@@ -986,16 +986,16 @@ Partial Public Class hp4xdev2Form
         Me.pictBoxCloseVar.TabIndex = 41
         Me.pictBoxCloseVar.TabStop = False
         '
-        'pictBoxReadyOnly
+        'pictBoxReadOnly
         '
-        Me.pictBoxReadyOnly.Image = CType(resources.GetObject("pictBoxReadyOnly.Image"), System.Drawing.Image)
-        Me.pictBoxReadyOnly.Location = New System.Drawing.Point(40, 8)
-        Me.pictBoxReadyOnly.Name = "pictBoxReadyOnly"
-        Me.pictBoxReadyOnly.Size = New System.Drawing.Size(24, 24)
-        Me.pictBoxReadyOnly.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
-        Me.pictBoxReadyOnly.TabIndex = 40
-        Me.pictBoxReadyOnly.TabStop = False
-        Me.pictBoxReadyOnly.Tag = ""
+        Me.pictBoxReadOnly.Image = CType(resources.GetObject("pictBoxReadOnly.Image"), System.Drawing.Image)
+        Me.pictBoxReadOnly.Location = New System.Drawing.Point(40, 8)
+        Me.pictBoxReadOnly.Name = "pictBoxReadOnly"
+        Me.pictBoxReadOnly.Size = New System.Drawing.Size(24, 24)
+        Me.pictBoxReadOnly.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
+        Me.pictBoxReadOnly.TabIndex = 40
+        Me.pictBoxReadOnly.TabStop = False
+        Me.pictBoxReadOnly.Tag = ""
         '
         'pictBoxVarEditorEditGrob
         '

@@ -5,11 +5,6 @@ Imports System
 Imports System.ComponentModel
 Partial Public Class hp4xdev2Form
     Inherits System.Windows.Forms.Form
-#Region "Windows Form Designer generated code"
-#End Region 
-    ''' <summary>
-    ''' Comments are ordered so the least obvious parts of the form come first.
-    ''' </summary>
     Private Sub pictBoxCenterGrob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pictBoxCenterGrob.Click
         Center_Grob()
     End Sub

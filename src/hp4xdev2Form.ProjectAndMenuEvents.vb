@@ -58,7 +58,7 @@ Partial Public Class hp4xdev2Form
 		Set_File_Read_Only()
 	End Sub
 
-	Private Sub pictBoxReadyOnly_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictBoxReadyOnly.Click
+	Private Sub pictBoxReadOnly_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictBoxReadOnly.Click
 		Set_File_Read_Only()
 	End Sub
 

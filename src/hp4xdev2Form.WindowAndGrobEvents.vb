@@ -1,6 +1,6 @@
 Partial Public Class hp4xdev2Form
     Inherits System.Windows.Forms.Form
-#Region " PRIVTAE TO THIS FORM BODY:  Window Event Functions "
+#Region " PRIVATE TO THIS FORM BODY:  Window Event Functions "
 
     Private Sub hp4xdev2Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim F As Form = sender
@@ -48,7 +48,7 @@ Partial Public Class hp4xdev2Form
             hp4xdev2ToolTip.SetToolTip(pictBoxChangeColor, "Change Selected Region Color")
             hp4xdev2ToolTip.SetToolTip(pictBoxChangeSize, "Change Preview Image Size")
             hp4xdev2ToolTip.SetToolTip(pictBoxSaveVar, "Save Variable")
-            hp4xdev2ToolTip.SetToolTip(pictBoxReadyOnly, "Set Variable To Ready Only")
+            hp4xdev2ToolTip.SetToolTip(pictBoxReadOnly, "Set Variable To Ready Only")
             hp4xdev2ToolTip.SetToolTip(pictBoxOpenVar, "Open Variable")
             hp4xdev2ToolTip.SetToolTip(pictBoxNewVar, "New Variable")
             hp4xdev2ToolTip.SetToolTip(pictBoxCloseVar, "Close Variable")

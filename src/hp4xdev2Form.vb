@@ -188,7 +188,7 @@ Partial Public Class hp4xdev2Form
 	''' </summary>
 	Friend WithEvents treeViewProject As System.Windows.Forms.TreeView
 	Friend WithEvents menuItemReadOnly As System.Windows.Forms.MenuItem
-	Friend WithEvents pictBoxReadyOnly As System.Windows.Forms.PictureBox
+	Friend WithEvents pictBoxReadOnly As System.Windows.Forms.PictureBox
 	Friend WithEvents lblListView As System.Windows.Forms.Label
 	Friend WithEvents pictBoxFind As System.Windows.Forms.PictureBox
 	Friend WithEvents menuItemSaveProjectAs As System.Windows.Forms.MenuItem

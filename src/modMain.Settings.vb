@@ -21,7 +21,7 @@ Partial Module modMain
         Dim isModified As Boolean
         Dim isGrob As Boolean       'true if it contains grob design, false it contains var, grob source or other text file 
         Dim isReadOnly As Boolean
-        Dim continousCheck As Integer
+        Dim continuousCheck As Integer
         Dim isCorrect As Boolean
         Dim lastAccessed As Integer
         Dim disposed As Boolean

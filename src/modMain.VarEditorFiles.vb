@@ -136,8 +136,8 @@ Partial Module modMain
         Dim ans As DialogResult
         Dim c As String
         Dim ir As Integer
-        Dim varFromProject As String
-        Dim projectName1 As String
+        Dim varFileName As String
+        Dim varFolder As String
         Dim tmpProjectName As String
 
         si = hp4xdev2frm.tabVarEditor.SelectedIndex
@@ -336,11 +336,11 @@ Partial Module modMain
             If ans = DialogResult.Yes Then
                 fullpath = vareditorinfo(si).filePath
                 ir = fullpath.LastIndexOfAny("\/".ToCharArray()) + 2
-                varFromProject = Mid(fullpath, ir, Len(fullpath) - ir + 1)
+                varFileName = Mid(fullpath, ir, Len(fullpath) - ir + 1)
                 ' Splits the saved path into its folder, without the trailing backslash, and its
                 ' file name: "C:\p\A" gives "C:\p" and "A".
-                projectName1 = Mid(fullpath, 1, ir - 2)
-                Add_Var(projectName1, varFromProject)
+                varFolder = Mid(fullpath, 1, ir - 2)
+                Add_Var(varFolder, varFileName)
             End If
         End If
 

@@ -351,9 +351,9 @@ Partial Module modMain
             Case DOWNLOAD_PROJECT_VIEW
                 Dim item As ListViewItem
                 Dim selected As String
-                Dim slectedItems As ListView.SelectedListViewItemCollection
-                slectedItems = hp4xdev2frm.listViewHP4XDEV2.SelectedItems
-                For Each item In slectedItems
+                Dim selectedItems As ListView.SelectedListViewItemCollection
+                selectedItems = hp4xdev2frm.listViewHP4XDEV2.SelectedItems
+                For Each item In selectedItems
                     ' FullPath joins node texts with "\", which doubles the separator after a node
                     ' whose text already ends in one. The Replace collapses that.
                     selected = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\").Replace("/\", "/") + "\" + item.Text
@@ -365,9 +365,9 @@ Partial Module modMain
             Case DOWNLOAD_FILE_VIEW
                 Dim item As ListViewItem
                 Dim selected As String
-                Dim slectedItems As ListView.SelectedListViewItemCollection
-                slectedItems = hp4xdev2frm.listViewHP4XDEV2.SelectedItems
-                For Each item In slectedItems
+                Dim selectedItems As ListView.SelectedListViewItemCollection
+                selectedItems = hp4xdev2frm.listViewHP4XDEV2.SelectedItems
+                For Each item In selectedItems
                     selected = hp4xdev2frm.treeViewHP4XDEV2.SelectedNode.FullPath.Replace("\\", "\").Replace("/\", "/") + "\" + item.Text
                     Call Open_Var(selected)
                 Next
