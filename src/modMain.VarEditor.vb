@@ -10,7 +10,7 @@ Partial Module modMain
         Dim si As Integer
         Dim tp As TabPage
         Dim richTextBox1 As RichTextBox
-        Dim txt50 As String
+        Dim txt As String
 
         si = hp4xdev2frm.tabVarEditor.SelectedIndex
         If si = -1 Then Exit Sub
@@ -18,10 +18,10 @@ Partial Module modMain
             Exit Sub
         End If
 
-        txt50 = "Paint Blank Box"
+        txt = "Paint Blank Box"
         ' A pickx0 of zero is taken to mean that no region has been picked yet.
         If pickx0 = 0 Then
-            MsgBox("No region selected!", MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, txt50)
+            MsgBox("No region selected!", MsgBoxStyle.Exclamation + MsgBoxStyle.OKOnly, txt)
             Exit Sub
         End If
 
@@ -32,9 +32,9 @@ Partial Module modMain
         ' The picked corners are 1-based and inclusive, so the origin is shifted down by one and
         ' the sizes add one. Str puts a space before non-negative numbers. For example, corners
         ' (3,5) and (10,9) give "PICT {# 2d,# 4d} # 8d # 5d BLANK REPL".
-        txt50 = "PICT {#" & Str(pickx0 - 1) & "d,#" & Str(picky0 - 1) & _
+        txt = "PICT {#" & Str(pickx0 - 1) & "d,#" & Str(picky0 - 1) & _
         "d} #" & Str(pickx1 - pickx0 + 1) & "d #" & Str(picky1 - picky0 + 1) & "d BLANK REPL"
-        richTextBox1.SelectedText = txt50
+        richTextBox1.SelectedText = txt
 
     End Sub
 
@@ -100,7 +100,7 @@ Partial Module modMain
 
     Public Sub typingAidSubMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim i As Integer
-        Dim txt50 As String
+        Dim txt As String
         Dim menuItem1 As MenuItem
         Dim myRichTextBox As RichTextBox
         Dim tp As TabPage
@@ -142,24 +142,24 @@ Partial Module modMain
                 myRichTextBox.SelectedText = vbCrLf & _
             "  start finish FOR counter" & vbCrLf & "    loop-clause" & vbCrLf & "  NEXT"
             Case 6
-                txt50 = "  start finish FOR counter" & vbCrLf & _
+                txt = "  start finish FOR counter" & vbCrLf & _
                 "    loop-clause" & vbCrLf & "  increment STEP"
-                myRichTextBox.SelectedText = vbCrLf & txt50
+                myRichTextBox.SelectedText = vbCrLf & txt
             Case 7
-                txt50 = "  DO" & vbCrLf & "    loop-clause" & vbCrLf & "  UNTIL test-clause END"
-                myRichTextBox.SelectedText = vbCrLf & txt50
+                txt = "  DO" & vbCrLf & "    loop-clause" & vbCrLf & "  UNTIL test-clause END"
+                myRichTextBox.SelectedText = vbCrLf & txt
             Case 8
-                txt50 = "  WHILE test-clause REPEAT" & vbCrLf & "    loop-clause" & vbCrLf & _
+                txt = "  WHILE test-clause REPEAT" & vbCrLf & "    loop-clause" & vbCrLf & _
                 "  END"
-                myRichTextBox.SelectedText = vbCrLf & txt50
+                myRichTextBox.SelectedText = vbCrLf & txt
             Case 9
                 ' The two grob templates go in at the caret without a leading line break, unlike
                 ' the block templates above.
-                txt50 = "PICT coordinate grob REPL"
-                myRichTextBox.SelectedText = txt50
+                txt = "PICT coordinate grob REPL"
+                myRichTextBox.SelectedText = txt
             Case 10
-                txt50 = "grob coordinate1 coordinate2 SUB"
-                myRichTextBox.SelectedText = txt50
+                txt = "grob coordinate1 coordinate2 SUB"
+                myRichTextBox.SelectedText = txt
         End Select
 
     End Sub
