@@ -111,7 +111,7 @@ Module modGrob
         Dim cellx As Integer
         Dim celly As Integer
 
-        Dim acolor, bcolor
+        Dim acolor, bcolor As Color
         Dim x1, y1 As Integer
 
         ' GRID_X_CELL + 1 lines are needed to close the last column; they run from x 0 to x 524.
@@ -242,7 +242,7 @@ Module modGrob
 
         Dim xp As Integer
         Dim yp As Integer
-        Dim acolor, bcolor
+        Dim acolor, bcolor As Color
 
         ' Each cell takes 4 x 3 screen pixels: a 3 x 2 fill, offset by one pixel from the grid
         ' lines. Cell 5 starts at x 17, y 13.
@@ -638,7 +638,8 @@ Module modGrob
     Public Sub Draw_Line_Box()
 
         Dim ix, iy As Integer
-        Dim lbfill, title
+        Dim lbfill As Boolean
+        Dim title As String
 
         title = "Draw Line/Box"
         lbfill = False
@@ -758,7 +759,8 @@ Module modGrob
 
     Public Sub Center_Grob()
 
-        Dim mpxsave, mpysave, pickx0save, pickx1save, picky0save, picky1save, title
+        Dim mpxsave, mpysave, pickx0save, pickx1save, picky0save, picky1save As Integer
+        Dim title As String
 
         title = "Center GROB"
 
